@@ -1,0 +1,57 @@
+Partial Class Frm_MainContainer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ItemContainer8 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_DeleteAllAlogs As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_DeleteAllPanels As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer17 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_DeleteBScans As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_DeleteInspection As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBar_File As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItem2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem5 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Rbar_QuickDownload As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents Btn_QuickDownload As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Rbar_Clear_Plans As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer24 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_Clear_Plans As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBar_Clear_Memory As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer25 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_ClearPC_Alogs As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_Clear_PC_Panels As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer26 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_Clear_PC_BScans As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBar_DA_File As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents Btn_OpenIP As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_SaveFile As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_SaveInspectionPlan2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_SaveExcelFile As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_SaveFile_IPOnly As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBar_Valid_Plans As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents Cmb_InspectionPlans As DevComponents.DotNetBar.ComboBoxItem
+    Friend WithEvents ComboItem10 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem11 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem12 As DevComponents.Editors.ComboItem
+    Friend WithEvents Btn_Display As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Rbar_ExportData As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer9 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_ExportData As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_SaveIP As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBar_ViewType As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer18 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_ScanView As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_MinMaxView As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_RangeView As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBar_DataView As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents Btn_DataView As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_PlanView As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_BLNView As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents FDlg_SaveFile As SaveFileDialog
+    Friend WithEvents FDlg_OpenFile As OpenFileDialog
+    Friend WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer2 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_Exit As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_KeepTrace As DevComponents.DotNetBar.CheckBoxItem
+    Private WithEvents m_DeviceNotification As VillaSoft.Framework.DeviceNotification.VSDeviceNotification
+End Class

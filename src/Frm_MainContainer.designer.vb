@@ -1,0 +1,62 @@
+Partial Class Frm_MainContainer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Rib_Menu As DevComponents.DotNetBar.RibbonControl
+    Friend WithEvents RibbonPanel2 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents CmbItem_Super As DevComponents.Editors.ComboItem
+    Friend WithEvents CmbItem_Quad As DevComponents.Editors.ComboItem
+    Friend WithEvents Cmb_ItemActiveView As DevComponents.Editors.ComboItem
+    Friend WithEvents Rbar_QuickPrint As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents Btn_QuickPrint As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_QuickWeb As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Rbar_OpenOffice As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer11 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_OO_ExportData As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer12 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_ViewDoc As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_OO_CloseDoc As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer13 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_OO_Options As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBar_Export As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer5 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_CreateDocument As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_ExportDocument As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer6 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents RBtn_ViewDoc As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_CloseDocument As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer4 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents RBtn_Options As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBar_AP_File As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents Btn_FileOpen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_FileSave As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Btn_InspectViewHome As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RPan_DataTransfer As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents Rbar_Home As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents Btn_Home As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonPanel1 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonBar4 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer14 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents LabelItem3 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents cmb_Languages As DevComponents.DotNetBar.ComboBoxItem
+    Friend WithEvents CmbItem_English As DevComponents.Editors.ComboItem
+    Friend WithEvents CmbItem_French As DevComponents.Editors.ComboItem
+    Friend WithEvents CmbItem_Spanish As DevComponents.Editors.ComboItem
+    Friend WithEvents CmbItem_German As DevComponents.Editors.ComboItem
+    Friend WithEvents CmbItem_Russian As DevComponents.Editors.ComboItem
+    Friend WithEvents CmbItem_Hungarian As DevComponents.Editors.ComboItem
+    Friend WithEvents CmbItem_Finnish As DevComponents.Editors.ComboItem
+    Friend WithEvents CmbItem_Chinese As DevComponents.Editors.ComboItem
+    Friend WithEvents CmbItem_Port As DevComponents.Editors.ComboItem
+    Friend WithEvents RibbonPanel5 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonBar8 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents Btn_Upgrade_Home As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBarClose As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents Btn_CloseLiceneKey As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RBar_LicenceKey As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer22 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Btn_LicenceKeyEntry As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Rbar_Thickness As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonPanel3 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonBar6 As DevComponents.DotNetBar.RibbonBar
+
+End Class

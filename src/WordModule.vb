@@ -1,0 +1,177 @@
+Imports Microsoft.Office.Interop.Word
+Imports Microsoft.Office.Interop.Excel
+
+
+Module WordModule
+    Private WithEvents Word As Microsoft.Office.Interop.Word.Application
+    Dim Excel As Microsoft.Office.Interop.Excel.Application
+    Dim doc As Microsoft.Office.Interop.Word.Document
+    Dim fName As String = "" 'File to open
+    Dim Word_Document_Open As Boolean = False
+    Dim PrintMsgOnQuitDocument As Boolean = True
+    Dim Dlg_FileSave As SaveFileDialog
+    Dim WordVersion As String
+
+    Const Heading1 = 63
+    Const Normal = 192
+    Const Heading2 = 64
+
+    Public Function Does_StyleExist(ByVal Stylename As String) As Boolean
+
+        Return 0
+
+    End Function
+
+
+    Public Function ShowDocument()
+
+        If Word_Document_Open = True Then
+            If fName <> "" Then
+                Word.Documents.Open(fName)
+            End If
+        Else
+            MsgBox("No Word Document Currently Open")
+        End If
+    End Function
+
+    Public Function SaveDocument()
+
+        Try
+            If Word_Document_Open = True Then
+                ' Word.Quit closes every open document and saves changes. The Quit handler also
+                ' clears the open flag.
+                Word.Quit(WdSaveOptions.wdSaveChanges)
+                Word_Document_Open = False
+            Else
+                MsgBox("No Word Document Currently Open")
+            End If
+        Catch ex As Exception
+            MsgBox("Unable to Close and Save Document - Document may have already been closed")
+            Word_Document_Open = False
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' Raised when Word quits. The flag suppresses the "closed" message for one quit only, then
+    ''' resets to True so later quits show it again.
+    ''' </summary>
+    Private Sub Word_Quit() Handles Word.Quit
+        If PrintMsgOnQuitDocument = True Then
+            MsgBox("Current Word Document Closed")
+        End If
+        Word_Document_Open = False
+        PrintMsgOnQuitDocument = True
+    End Sub
+
+    Private Function IsWordAvailable() As Boolean
+        Return True
+    End Function
+
+    Public Sub QuickPrintDocument(ByVal m_ReportData As DataStructures.DFDType, ByVal PrintType As Integer)
+        Dim LogoPath As String = ""
+        Dim CompanyName As String = ""
+        Dim TemplatePath As String = ""
+        Dim PrinterName As String = ""
+
+        If Create_WordDocument(True) Then
+
+            With Word
+                LogoPath = My.Settings.Logopath
+                CompanyName = My.Settings.CompanyName
+                TemplatePath = My.Settings.TemplatePath
+
+
+                ' InStr returns a nonzero position when the setting still holds the "*.dot"
+                ' wildcard pattern. That counts as unset, the same as an empty path.
+                If TemplatePath = "" Or InStr(TemplatePath, "*.dot") Then
+                    TemplatePath = System.Windows.Forms.Application.StartupPath & "\ZALNOTIX Template.dot"
+                End If
+
+                WordVersion = Word.Version
+                If Word.Version = vbNullString Then
+                    MsgBox("Microsoft Word not installed")
+                    Exit Sub
+                End If
+
+                '********Code Below for a word document****************
+
+                If LogoPath = Nothing Then LogoPath = ""
+                ' In VB a Nothing string equals "" here, so a null setting is stored as an empty
+                ' string.
+                If CompanyName = Nothing Then CompanyName = ""
+
+                ' After the fallback above, the path is never empty and never contains "*.dot", so
+                ' the header and footer are always added.
+                If InStr(TemplatePath, "*.dot") = False And TemplatePath <> "" Then
+                    'Creates a new file based on the Template created by the user
+                    Try
+                        doc = .Documents.Add(TemplatePath)
+                    Catch ex As Exception
+                        MsgBox("Unable to Create Microsoft Word Document")
+                        Word_Document_Open = False
+                        Exit Sub
+                    End Try
+
+                    Word_Document_Open = True
+                    'Inserts the Footer
+                    .ActiveWindow.ActivePane.View.SeekView = WdSeekView.wdSeekCurrentPageFooter
+                    With .ActiveWindow.Selection.Font
+                        .Name = "Arial"
+                        .Size = 8
+
+                    End With
+                    With .ActiveWindow.Selection.ParagraphFormat
+                        .Alignment = WdParagraphAlignment.wdAlignParagraphCenter
+                    End With
+
+                    .ActiveWindow.Selection.TypeText(CompanyName)
+                    'Inserts the Header
+                    .ActiveWindow.ActivePane.View.SeekView = WdSeekView.wdSeekCurrentPageHeader
+                    With .ActiveWindow.Selection.Font
+                        .Name = "Arial"
+                        .Size = 8
+
+                    End With
+                    With .ActiveWindow.Selection.ParagraphFormat
+                        .Alignment = WdParagraphAlignment.wdAlignParagraphCenter
+                    End With
+
+                    .ActiveWindow.Selection.TypeText("ZALNOTIX 3")
+
+                    ' Returns from the header to the body so the exported report data is not typed
+                    ' into the header.
+                    .ActiveWindow.ActivePane.View.SeekView = WdSeekView.wdSeekMainDocument
+
+                End If
+                Export_Alog(m_ReportData, True)
+                If PrintType = 1 Then
+                    'Brings up a standard print dialog
+                    Dim settings As New System.Drawing.Printing.PrinterSettings
+                    Dim dlg As New PrintDialog
+                    ' A new PrinterSettings starts the dialog at the default printer.
+                    dlg.PrinterSettings = settings
+                    dlg.UseEXDialog = True
+                    If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+                        PrinterName = dlg.PrinterSettings.PrinterName
+                        .ActivePrinter = PrinterName
+                        .PrintOut()
+                    End If
+
+                    ' Cleared before the Quit below so the Quit handler skips its "closed"
+                    ' message. It is cleared whether or not the dialog was confirmed.
+                    PrintMsgOnQuitDocument = False
+                ElseIf PrintType = 2 Then
+                    PrintMsgOnQuitDocument = False
+                    'Bring up a print preview
+                    doc.WebPagePreview()
+                    Utils.Delay(1000)
+                End If
+                'Close Word
+                .Quit(SaveChanges:=Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
+
+            End With
+        End If
+    End Sub
+
+End Module
