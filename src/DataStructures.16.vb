@@ -104,6 +104,11 @@ Partial Public Module DataStructures
         Dim Value As String
     End Structure
 
+    'Indexes of DFDType.GATE(), in the order Get_GATE reads them
+    Public Const GateA As Integer = 0
+    Public Const GateB As Integer = 1
+    Public Const GateIFT As Integer = 2
+
     Public Structure DFDType
         Dim Model As iDFDItemType
         ''' <summary>
@@ -231,6 +236,12 @@ Partial Public Module DataStructures
         Dim Volts As DFDItemType
         Dim Edge As DFDItemType
     End Structure
+
+    'Values of T_AdvT_Settings.Grid_Mode: one column, or Grid_Colm_Max columns
+    Public Enum GridMode
+        TwoD = 0
+        Three_D = 1
+    End Enum
 
     Public Structure T_AdvT_Settings
 

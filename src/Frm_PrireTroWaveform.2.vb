@@ -34,6 +34,9 @@ Partial Public Class Frm_PrireTroWaveform
     Private ViewPortinFocus As Int32 = 0
     Private DuelViewModeSelected As Int32 = 1
     Private CurrentViewMode As Int32 = 1
+    Private Enum Viewmode
+        Laboratory_Viewmode = 1
+    End Enum
 
     Private PermissionsErrorShown As Boolean = False
 

@@ -32,6 +32,10 @@ Module Utils
     Public Const DFD_TYPE_DFDLite As Integer = 3
     Public Const DFD_TYPE_KESTRELV2 As Integer = 4
     Public Const DFD_TYPE_KESTRELV2AT As Integer = 5
+    Public Enum ZALNOTIXModels
+        Falcon = DFD_TYPE_FALCON
+        Kestrel = DFD_TYPE_KESTREL
+    End Enum
 
     'Buffer Length Constants
     Private Const CommPortMax As Integer = 40
@@ -44,6 +48,14 @@ Module Utils
     'TransView Modes Constants
     Public Const TransView_MemoryStoreMode As Integer = 1
     Public Const TransView_ThicknessStoreMode As Integer = 2
+    Public Enum TransViewMode
+        TransView_NoDFD = 0
+        TransView_Old = TransView_MemoryStoreMode
+        TransView_InspEdit = TransView_ThicknessStoreMode
+    End Enum
+    Public Enum PreferredScreen
+        DTab_InspectionPlan = TransView_ThicknessStoreMode
+    End Enum
 
 #End Region
 

@@ -44,6 +44,9 @@ Module comms_module
     Public Const GS As Char = Chr(29)
     Public Const RS As Char = Chr(30)
     Public Const US As Char = Chr(31)
+    Public Const FS As String = Chr(31)
+    Public Const CR As Char = Chr(13)
+    Public Const LF As Char = Chr(10)
 
     ''' <summary>
     ''' After Load_names_file this is the upper index of Unit_Name and Unit_FileNames, not a count.
@@ -1630,7 +1633,7 @@ ERR_TRAP:
     ''' be the slot address paired with it in START_PROCEDURE.
     ''' </summary>
     Public Function Download_Language(Optional ByVal lang_file As Integer = 0, Optional ByVal tmpAddr As String = "", _
-                                    Optional ByVal thr_background = Nothing, _
+                                    Optional ByVal thr_background As Object = Nothing, _
                                     Optional ByVal LABEL_USE As Label = Nothing) As String
 
         On Error GoTo ERR_TRAP
@@ -1731,7 +1734,7 @@ ERR_TRAP:
     ''' With no file chosen, control falls into ERR_TRAP after the message and returns "ERROR".
     ''' </summary>
     Public Function Download_Software(Optional ByVal lang_file As Integer = 0, _
-                                    Optional ByVal thr_background = Nothing, _
+                                    Optional ByVal thr_background As Object = Nothing, _
                                     Optional ByVal LABEL_USE As Label = Nothing) As String
 
         On Error GoTo ERR_TRAP
@@ -1774,7 +1777,7 @@ ERR_TRAP:
     ''' Sends each non-blank line of DFD_File(SELECTED_FILE) in order with write_com. Returns
     ''' "SUCCESS" or "ERROR".
     ''' </summary>
-    Public Function Download_File(ByVal SELECTED_FILE As Integer, Optional ByVal thr_background = Nothing, Optional ByVal LABEL_USE As Label = Nothing) As String
+    Public Function Download_File(ByVal SELECTED_FILE As Integer, Optional ByVal thr_background As Object = Nothing, Optional ByVal LABEL_USE As Label = Nothing) As String
 
         Dim SUCCESS As Boolean
         Dim display_message, final_result As String
