@@ -71,8 +71,8 @@ Partial Public Module DataStructures
             count = 0
             ' Indexes 0 to 254 give 255 min/max pairs, so the line holds 510 values.
             Do
-                MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.ALog.minVals.Item(count).Value & vbCrLf))
-                MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.ALog.maxVals.Item(count).Value & vbCrLf))
+                MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.ALog.minVals(count).Value & vbCrLf))
+                MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.ALog.maxVals(count).Value & vbCrLf))
                 count = count + 1
             Loop Until count = 255
             ' No comma follows the tag because MessAgeStr already begins with one. This gives
@@ -130,8 +130,8 @@ Partial Public Module DataStructures
             ' example, NumPoints 3 gives "RP,x1,y1,x2,y2,x3,y3". If NumPoints is 0, the line is
             ' just "RP".
             For index2 = 1 To CInt(Val(DFD.DAC.CurvesPoints.NumPoints.Value))
-                MessAgeStr = MessAgeStr & "," & DFD.DAC.CurvesPoints.CurveX.Item(index2)
-                MessAgeStr = MessAgeStr & "," & DFD.DAC.CurvesPoints.CurveY.Item(index2)
+                MessAgeStr = MessAgeStr & "," & DFD.DAC.CurvesPoints.CurveX(index2)
+                MessAgeStr = MessAgeStr & "," & DFD.DAC.CurvesPoints.CurveY(index2)
             Next index2
 
             Print(1, "RP" & VB.Trim(MessAgeStr) & vbCrLf)
@@ -142,8 +142,8 @@ Partial Public Module DataStructures
                 count = 0
                 ' Indexes 0 to 251 give 252 pairs, which is 504 values on the DC line.
                 Do
-                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.DAC.DacCurveImage.minVals.Item(count).Value))
-                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.DAC.DacCurveImage.maxVals.Item(count).Value))
+                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.DAC.DacCurveImage.minVals(count).Value))
+                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.DAC.DacCurveImage.maxVals(count).Value))
                     count = count + 1
                 Loop Until count = 252
                 Print(1, "DC" & VB.Trim(MessAgeStr) & vbCrLf)
@@ -170,8 +170,8 @@ Partial Public Module DataStructures
                 MessAgeStr = ""
                 count = 0
                 Do
-                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.AVG.AvgCurveImage.minVals.Item(count).Value))
-                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.AVG.AvgCurveImage.maxVals.Item(count).Value))
+                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.AVG.AvgCurveImage.minVals(count).Value))
+                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.AVG.AvgCurveImage.maxVals(count).Value))
                     count = count + 1
                 Loop Until count = 252
                 Print(1, "AC" & VB.Trim(MessAgeStr) & vbCrLf)
@@ -204,8 +204,8 @@ Partial Public Module DataStructures
             ' This uses the same layout as RP: pairs from index 1 to NumPoints, shown as
             ' "YP,x1,y1,...".
             For index3 = 1 To CInt(Val(DFD.TCG.CurvesPoints.NumPoints.Value))
-                MessAgeStr = MessAgeStr & "," & DFD.TCG.CurvesPoints.CurveX.Item(index3)
-                MessAgeStr = MessAgeStr & "," & DFD.TCG.CurvesPoints.CurveY.Item(index3)
+                MessAgeStr = MessAgeStr & "," & DFD.TCG.CurvesPoints.CurveX(index3)
+                MessAgeStr = MessAgeStr & "," & DFD.TCG.CurvesPoints.CurveY(index3)
             Next index3
             Print(1, "YP" & VB.Trim(MessAgeStr) & vbCrLf)
             Print(1, "YR," & VB.Trim(DFD.TCG.Range.Value) & vbCrLf)
@@ -216,7 +216,7 @@ Partial Public Module DataStructures
                 ' This image has one value per index, 0 to 254, so the line holds 255 values, not
                 ' pairs.
                 Do
-                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.TCG.TCGCurveImage.Values.Item(count) & vbCrLf))
+                    MessAgeStr = MessAgeStr & "," & VB.Trim(Str(DFD.TCG.TCGCurveImage.Values(count) & vbCrLf))
                     count = count + 1
                 Loop Until count = 255
                 Print(1, "YC" & VB.Trim(MessAgeStr) & vbCrLf)

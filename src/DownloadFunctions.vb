@@ -883,4 +883,15 @@ Module DownloadFunctions
         Return HexFilename
     End Function
 
+    ''' <summary>
+    ''' Fetches the file at RemoteUri over FTP into LocalFile, logging in as User with Password.
+    ''' Callers catch a failed transfer and then check that LocalFile exists.
+    ''' </summary>
+    Public Sub Download_FtpFile(ByVal LocalFile As String, ByVal RemoteUri As Uri, ByVal User As String, ByVal Password As String)
+        Using Client As New Net.WebClient
+            Client.Credentials = New Net.NetworkCredential(User, Password)
+            Client.DownloadFile(RemoteUri, LocalFile)
+        End Using
+    End Sub
+
 End Module

@@ -523,4 +523,18 @@ Partial Public Class Frm_AdvThicknessDataView
     End Sub
 
 
+    ''' <summary>
+    ''' Fills GrdView_Thicknesses with the readings of plan CurrIP, coloured by ViewType.
+    ''' </summary>
+    Public Sub Populate_Grid(ByVal CurrIP As Integer, ByVal ViewType As Integer)
+        Throw New NotImplementedException("Populate_Grid: owed by the inspection-plan data view issue")
+    End Sub
+
+    ''' <summary>
+    ''' Shows the A-scan or B-scan, calibration and notes of the reading at Row, Column of plan CurrIP.
+    ''' </summary>
+    Public Sub Display_WaveData(ByVal CurrIP As Integer, ByVal Row As Integer, ByVal Column As Integer)
+        Throw New NotImplementedException("Display_WaveData: owed by the inspection-plan data view issue")
+    End Sub
+
 End Class

@@ -1,4 +1,5 @@
 Imports ZALNOTIX.DataStructures.DataFunctions
+Imports System
 Imports System.Windows.Forms
 Imports DevComponents.DotNetBar
 

@@ -630,7 +630,7 @@ Module Graphical_Display
 
             ' InStr looks for the digit 5 or 3 anywhere in the mode text, so any mode string
             ' containing either digit draws the curve.
-            If (InStr(DFD.AVG.mode.Value, 5, CompareMethod.Binary) > 0) Or (InStr(DFD.AVG.mode.Value, 3, CompareMethod.Binary) > 0) Then
+            If (InStr(DFD.AVG.mode.Value, "5", CompareMethod.Binary) > 0) Or (InStr(DFD.AVG.mode.Value, "3", CompareMethod.Binary) > 0) Then
                 AVGDelay = False
                 ' Reads counter+1 up to 251, so the curve arrays need at least 252 entries. Point
                 ' 0 is never drawn.

@@ -174,4 +174,19 @@ Module WordModule
         End If
     End Sub
 
+    ''' <summary>
+    ''' Starts Word and makes a document from the template; unless Quick, asks where to keep it.
+    ''' True when a document is open.
+    ''' </summary>
+    Public Function Create_WordDocument(ByVal Quick As Boolean) As Boolean
+        Throw New NotImplementedException("Create_WordDocument: owed by the Word report issue")
+    End Function
+
+    ''' <summary>
+    ''' Writes the captured A-scan picture and the record's calibration values into the document.
+    ''' </summary>
+    Public Sub Export_Alog(ByVal m_ReportData As DataStructures.DFDType, ByVal QuickPrint As Boolean)
+        Throw New NotImplementedException("Export_Alog: owed by the Word report issue")
+    End Sub
+
 End Module
