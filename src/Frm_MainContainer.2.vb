@@ -251,7 +251,7 @@ Partial Public Class Frm_MainContainer
         CurrentDisplayed.Refresh()
     End Sub
 
-    Private Sub Btn_Home_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_InspectViewHome.Click, Btn_Home.Click, Btn_ThickHome.Click, Btn_InspectHome.Click, Btn_WaveformHome.Click, Btn_Upgrade_Home.Click
+    Private Sub Btn_Home_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_InspectViewHome.Click, Btn_Home.Click, Btn_ThickHome.Click, Btn_InspectHome.Click, Btn_WaveformHome.Click, Btn_Upgrade_Home.Click, Btn_CloseLiceneKey.Click
         Display_ZALNOTIX3_HomePage()
     End Sub
 
@@ -634,9 +634,9 @@ Partial Public Class Frm_MainContainer
     Private Sub Btn_KeepTrace_CheckedChanged(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles Btn_KeepTrace.CheckedChanged
         If Btn_KeepTrace.Checked Then
 
-            Dim FilePathN As String = "trace.log"
+            Dim FilePathN As String = "SerialCommunication.log"
             Dim sw As System.IO.StreamWriter = Nothing
-            ' Only an existing trace.log, relative to the current working directory, is emptied,
+            ' Only an existing SerialCommunication.log (the file clsWriteLog writes), relative to the current working directory, is emptied,
             ' by overwriting it with a single space. A missing file is not created here.
             If System.IO.File.Exists(FilePathN) Then
                 System.IO.File.WriteAllText(FilePathN, " ")
@@ -677,6 +677,7 @@ Partial Public Class Frm_MainContainer
     End Sub
 
     Private Sub Rtab_Transfer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rtab_Transfer.Click
+        Rtab_Transfer_display()
     End Sub
 
     Private Sub Btn_Aboutme_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Aboutme.Click

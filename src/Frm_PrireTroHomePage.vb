@@ -140,6 +140,10 @@ Public Class Frm_PrireTroHomePage
     Private Sub Btn_InspectTransfer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_InspectTransfer.Click
         Frm_MainContainer.Rtab_Transfer_display(PreferredScreen.DTab_InspectionPlan)
     End Sub
+
+    Private Sub Btn_DSeriesLicence_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_DSeriesLicence.Click
+        Frm_MainContainer.LicenceKeyEntry_Display()
+    End Sub
 #End Region
 
 

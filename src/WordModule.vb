@@ -56,7 +56,7 @@ Module WordModule
     ''' Raised when Word quits. The flag suppresses the "closed" message for one quit only, then
     ''' resets to True so later quits show it again.
     ''' </summary>
-    Private Sub Word_Quit() Handles Word.Quit
+    Private Sub Word_Quit() Handles Word.ApplicationEvents4_Event_Quit
         If PrintMsgOnQuitDocument = True Then
             MsgBox("Current Word Document Closed")
         End If

@@ -451,6 +451,7 @@ Module comms_module
             System.Windows.Forms.Application.DoEvents()
 
             Try
+                If DataBuffer.r_freshdata = False AndAlso RS232_SerialPort.BytesToRead > 0 Then SerialPort1_DataReceived(RS232_SerialPort, Nothing)
                 If DataBuffer.r_freshdata = True Then
                     ch = DataBuffer.Read_Received()
                 Else
@@ -587,8 +588,9 @@ Module comms_module
 
     End Function
     ''' <summary>
-    ''' Runs when the port reports received characters. It appends everything currently waiting to
-    ''' DataBuffer, where write_com reads it.
+    ''' Runs when the port reports received characters, and with e Nothing when a reader finds
+    ''' DataBuffer empty while bytes wait (Mono never raises DataReceived). It appends everything
+    ''' currently waiting to DataBuffer, where write_com reads it.
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs) Handles RS232_SerialPort.DataReceived
         Dim m_Data As String = String.Empty
@@ -596,7 +598,7 @@ Module comms_module
         System.Windows.Forms.Application.DoEvents()
 
 
-        If e.EventType = System.IO.Ports.SerialData.Chars Then
+        If e Is Nothing OrElse e.EventType = System.IO.Ports.SerialData.Chars Then
             Dim m_bytes As Integer = RS232_SerialPort.BytesToRead()
             Dim m_buf(m_bytes - 1) As Byte
             RS232_SerialPort.Read(m_buf, 0, m_bytes)
@@ -627,6 +629,7 @@ Module comms_module
     Public Function Read_Data_Buffer()
         Dim rec_d As String
         rec_d = ""
+        If DataBuffer.r_freshdata = False AndAlso RS232_SerialPort.BytesToRead > 0 Then SerialPort1_DataReceived(RS232_SerialPort, Nothing)
         If DataBuffer.r_freshdata = True Then
             rec_d = DataBuffer.Read_Received()
         Else
