@@ -175,18 +175,77 @@ Module WordModule
     End Sub
 
     ''' <summary>
-    ''' Starts Word and makes a document from the template; unless Quick, asks where to keep it.
-    ''' True when a document is open.
+    ''' Starts Word. When Quick, the caller makes its own document from the template; otherwise
+    ''' this asks where to keep the report (Dlg_FileSave → fName) and makes it from the template
+    ''' with the company name in the footer. True when Word runs and, unless Quick, a document is
+    ''' open.
     ''' </summary>
     Public Function Create_WordDocument(ByVal Quick As Boolean) As Boolean
-        Throw New NotImplementedException("Create_WordDocument: owed by the Word report issue")
+        Dim TemplatePath As String = My.Settings.TemplatePath
+        Try
+            Word = CreateObject("Word.Application")
+        Catch ex As Exception
+            MsgBox("Microsoft Word not installed")
+            Return False
+        End Try
+        If Quick Then Return True
+
+        Dlg_FileSave = New SaveFileDialog
+        Dlg_FileSave.Filter = "Word Documents (*.doc)|*.doc"
+        If Dlg_FileSave.ShowDialog() <> DialogResult.OK Then
+            Word.Quit(WdSaveOptions.wdDoNotSaveChanges)
+            Return False
+        End If
+        fName = Dlg_FileSave.FileName
+
+        If TemplatePath = "" Or InStr(TemplatePath, "*.dot") Then
+            TemplatePath = System.Windows.Forms.Application.StartupPath & "\ZALNOTIX Template.dot"
+        End If
+        Try
+            doc = Word.Documents.Add(TemplatePath)
+            doc.SaveAs(fName)
+        Catch ex As Exception
+            MsgBox("Unable to Create Microsoft Word Document")
+            Return False
+        End Try
+        Word.ActiveWindow.ActivePane.View.SeekView = WdSeekView.wdSeekCurrentPageFooter
+        Word.ActiveWindow.Selection.ParagraphFormat.Alignment = WdParagraphAlignment.wdAlignParagraphCenter
+        Word.ActiveWindow.Selection.TypeText(My.Settings.CompanyName)
+        Word.ActiveWindow.ActivePane.View.SeekView = WdSeekView.wdSeekMainDocument
+        Word_Document_Open = True
+        Return True
     End Function
 
     ''' <summary>
-    ''' Writes the captured A-scan picture and the record's calibration values into the document.
+    ''' Writes the A-scan picture that Capture_ASCAN saved, then the record's notes and
+    ''' calibration values, into the open document.
     ''' </summary>
     Public Sub Export_Alog(ByVal m_ReportData As DataStructures.DFDType, ByVal QuickPrint As Boolean)
-        Throw New NotImplementedException("Export_Alog: owed by the Word report issue")
+        If Not Word_Document_Open Then
+            MsgBox("No Word Document Currently Open")
+            Exit Sub
+        End If
+        With Word.ActiveWindow.Selection
+            .Font.Name = "Arial"
+            .Font.Size = 10
+            .TypeText("Label: " & m_ReportData.Notes.Label.Value & vbCr)
+            .TypeText("Location: " & m_ReportData.Notes.Location.Value & vbCr)
+            .TypeText("Operator: " & m_ReportData.Notes.Operator_Label.Value & vbCr)
+            .TypeText("Probe: " & m_ReportData.Notes.Probe.Value & vbCr)
+            .InlineShapes.AddPicture(System.Windows.Forms.Application.UserAppDataPath & "\ASCANIMAGE.bmp")
+            .TypeParagraph()
+            .TypeText("Range: " & m_ReportData.CAL.Range.Value & vbCr)
+            .TypeText("Velocity: " & m_ReportData.CAL.Velocity.Value & vbCr)
+            .TypeText("Delay: " & m_ReportData.CAL.Delay.Value & vbCr)
+            .TypeText("Probe Zero: " & m_ReportData.CAL.Zero.Value & vbCr)
+            .TypeText("Gain: " & m_ReportData.CAL.Gain.Value & vbCr)
+            .TypeText("Frequency: " & m_ReportData.AMP.FreqString.Value & vbCr)
+            .TypeText("Detector: " & m_ReportData.AMP.Detector.Value & vbCr)
+            .TypeText("Transmitter: " & m_ReportData.TX.mode.Value & vbCr)
+            .TypeText("Measurement: " & m_ReportData.MEAS.mode.Value & vbCr)
+            .TypeText("Gate A: " & m_ReportData.GATE(GateA).State.Value & " " & m_ReportData.GATE(GateA).Start.Value & " " & m_ReportData.GATE(GateA).Width.Value & " " & m_ReportData.GATE(GateA).Level.Value & vbCr)
+            .TypeText("Gate B: " & m_ReportData.GATE(GateB).State.Value & " " & m_ReportData.GATE(GateB).Start.Value & " " & m_ReportData.GATE(GateB).Width.Value & " " & m_ReportData.GATE(GateB).Level.Value & vbCr)
+        End With
     End Sub
 
 End Module
