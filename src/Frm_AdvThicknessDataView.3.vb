@@ -524,17 +524,133 @@ Partial Public Class Frm_AdvThicknessDataView
 
 
     ''' <summary>
-    ''' Fills GrdView_Thicknesses with the readings of plan CurrIP, coloured by ViewType.
+    ''' Fills GrdView_Thicknesses with the readings of plan CurrIP. Grid row r and column c hold
+    ''' ThicknessReadings(r, c), as on the plan sheet and as the cell click hands them back to
+    ''' Display_WaveData; the Y labels head the rows and the X labels the columns. ViewType colours
+    ''' the cells as ChangeViewType's legends say: 0 by the reading's waveform flag, 1 against the
+    ''' alarm limits, 2 by the range bands. Positions without a reading stay blank and plain.
     ''' </summary>
     Public Sub Populate_Grid(ByVal CurrIP As Integer, ByVal ViewType As Integer)
-        Throw New NotImplementedException("Populate_Grid: owed by the inspection-plan data view issue")
+        Dim Row As Integer
+        Dim Colm As Integer
+        Dim Band As Integer
+        Dim Reading As DataStructures.T_Thickness_Reading
+        Dim CellColour As Color
+
+        ' The scan view button is live before any plan is chosen; an invalid plan has no readings.
+        If InspectionPlans(CurrIP).IsValid = False Then Exit Sub
+
+        GrdView_Thicknesses.ColumnCount = Val(InspectionPlans(CurrIP).ISP_Settings.Grid_Colm_Max)
+        GrdView_Thicknesses.RowCount = Val(InspectionPlans(CurrIP).ISP_Settings.Grid_Row_Max)
+        ' Load hides the headers of the empty grid; a filled grid shows where each reading was taken.
+        GrdView_Thicknesses.ColumnHeadersVisible = True
+        GrdView_Thicknesses.RowHeadersVisible = True
+
+        ' Unlabelled columns are lettered and unlabelled rows numbered from 1, as on the plan sheet.
+        For Colm = 0 To GrdView_Thicknesses.ColumnCount - 1
+            If InspectionPlans(CurrIP).XCustomLabels.IsValid AndAlso InspectionPlans(CurrIP).XCustomLabels.Label(Colm) <> "" Then
+                GrdView_Thicknesses.Columns(Colm).HeaderText = InspectionPlans(CurrIP).XCustomLabels.Label(Colm)
+            Else
+                GrdView_Thicknesses.Columns(Colm).HeaderText = Get_ColAlpha_From_Int(Colm + 1)
+            End If
+        Next
+
+        For Row = 0 To GrdView_Thicknesses.RowCount - 1
+            If InspectionPlans(CurrIP).YCustomLabels.IsValid AndAlso InspectionPlans(CurrIP).YCustomLabels.Label(Row) <> "" Then
+                GrdView_Thicknesses.Rows(Row).HeaderCell.Value = InspectionPlans(CurrIP).YCustomLabels.Label(Row)
+            Else
+                GrdView_Thicknesses.Rows(Row).HeaderCell.Value = CStr(Row + 1)
+            End If
+
+            For Colm = 0 To GrdView_Thicknesses.ColumnCount - 1
+                Reading = InspectionPlans(CurrIP).ThicknessReadings(Row, Colm)
+                CellColour = Color.Empty
+
+                ' A thickness of 100000 is no measurement and shows as dashes, as in Display_CalData.
+                If Reading.IsValid = False Then
+                    GrdView_Thicknesses(Colm, Row).Value = Nothing
+                ElseIf Reading.Thickness = 100000 Then
+                    GrdView_Thicknesses(Colm, Row).Value = "-------"
+                Else
+                    GrdView_Thicknesses(Colm, Row).Value = Reading.Thickness
+                End If
+
+                If Reading.IsValid And ViewType = 0 Then
+                    ' Flags 10 and 3 carry an A-scan (max/min pairs), 11 and 5 a B-scan (one value
+                    ' per point), as Read_WaveLine stores them; any other reading has its
+                    ' calibration only.
+                    Select Case Val(Reading.Waveform_TFlag)
+                        Case 10, 3
+                            CellColour = Color.LightCyan
+                        Case 11, 5
+                            CellColour = Color.LightGreen
+                        Case Else
+                            CellColour = Color.LightSteelBlue
+                    End Select
+                ElseIf Reading.IsValid And Reading.Thickness <> 100000 And ViewType = 1 Then
+                    If Reading.Thickness < Val(InspectionPlans(CurrIP).ISP_Settings.Alarm_Limit_Min) Then
+                        CellColour = Color.LightBlue
+                    ElseIf Reading.Thickness > Val(InspectionPlans(CurrIP).ISP_Settings.Alarm_Limit_Max) Then
+                        CellColour = Color.LightGoldenrodYellow
+                    Else
+                        CellColour = Color.LightGreen
+                    End If
+                ElseIf Reading.IsValid And Reading.Thickness <> 100000 And ViewType = 2 Then
+                    ' Outer colours as DisplayRangeLabels shows them. Band n runs from boundary n to
+                    ' n + 1, and a value on a boundary takes the lower band.
+                    If Reading.Thickness < RangeUpperLimit(0) Then
+                        CellColour = Color.Yellow
+                    ElseIf Reading.Thickness > RangeUpperLimit(10) Then
+                        CellColour = Color.Blue
+                    Else
+                        Band = 0
+                        Do While Reading.Thickness > RangeUpperLimit(Band + 1)
+                            Band += 1
+                        Loop
+                        CellColour = RangeColourMap(Band)
+                    End If
+                End If
+
+                ' Color.Empty falls back to the grid's default cell colour.
+                GrdView_Thicknesses(Colm, Row).Style.BackColor = CellColour
+            Next
+        Next
+        GrdView_Thicknesses.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
+
     End Sub
 
     ''' <summary>
-    ''' Shows the A-scan or B-scan, calibration and notes of the reading at Row, Column of plan CurrIP.
+    ''' Shows the reading at grid Row, Column of plan CurrIP (ThicknessReadings(Row, Column), as
+    ''' Populate_Grid lays them out): its A-scan or B-scan with the scan details, or its
+    ''' calibration when it carries no waveform, then its notes. A header click (-1) or a position
+    ''' outside the grid does nothing; a position without a reading shows the blank calibration.
     ''' </summary>
     Public Sub Display_WaveData(ByVal CurrIP As Integer, ByVal Row As Integer, ByVal Column As Integer)
-        Throw New NotImplementedException("Display_WaveData: owed by the inspection-plan data view issue")
+        Dim Reading As DataStructures.T_Thickness_Reading
+        Dim CurrentCalibration As DataStructures.T_Thickness_Calibration
+
+        If Row < 0 Or Column < 0 Or Row >= GrdView_Thicknesses.RowCount Or Column >= GrdView_Thicknesses.ColumnCount Then Exit Sub
+
+        Reading = InspectionPlans(CurrIP).ThicknessReadings(Row, Column)
+        CurrentCalibration = InspectionPlans(CurrIP).Calibration(Row, Column)
+        If Reading.IsValid = False Then
+            Display_Blank_Cal()
+            Exit Sub
+        End If
+
+        ' The same flags as the scan view colours in Populate_Grid.
+        Select Case Val(Reading.Waveform_TFlag)
+            Case 10, 3
+                Display_Alog_Data(Reading.WaveFormdataMax, CurrentCalibration, Reading.Thickness)
+            Case 11, 5
+                ' The B-scan display keeps the array it is given and zeroes it when cleared, so it
+                ' gets a copy and the plan keeps its data.
+                Display_BScan_Data(CType(Reading.WaveFormdataMax.Clone(), Double()), Val(CurrentCalibration.Range), CurrentCalibration, Reading.Thickness)
+            Case Else
+                Display_CalData(CurrentCalibration, Reading.Thickness)
+        End Select
+        DisplayNotes(InspectionPlans(CurrIP), Row, Column)
+
     End Sub
 
 End Class

@@ -130,6 +130,7 @@ Namespace Global.DevComponents.DotNetBar
         Public Event SelectedTabChanged As EventHandler
 
         Public Sub New()
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             Tabs = New TabsCollection(Me)
             mStrip = New TabStrip(Me)
             Controls.Add(mStrip)
@@ -172,6 +173,12 @@ Namespace Global.DevComponents.DotNetBar
         Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
             MyBase.OnControlAdded(e)
             If e.Control IsNot mStrip Then e.Control.Dock = DockStyle.Fill
+        End Sub
+
+        ''' <summary>Lays out once the handle exists: a ResumeLayout(False) in designer code leaves the layout pending under Mono.</summary>
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            PerformLayout()
         End Sub
 
         Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)

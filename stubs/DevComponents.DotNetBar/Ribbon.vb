@@ -514,7 +514,7 @@ Namespace Global.DevComponents.DotNetBar
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
             Dim cap As New Rectangle(0, Height - CaptionHeight, Width - 1, CaptionHeight)
-            Using b As New SolidBrush(ControlPaint.Dark(BackColor, 0.05F))
+            Using b As New SolidBrush(Color.FromArgb(BackColor.R * 9 \ 10, BackColor.G * 9 \ 10, BackColor.B * 9 \ 10))
                 e.Graphics.FillRectangle(b, cap)
             End Using
             TextRenderer.DrawText(e.Graphics, Text, Font, cap, ForeColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
@@ -590,6 +590,12 @@ Namespace Global.DevComponents.DotNetBar
             End If
         End Sub
 
+        ''' <summary>Lays out once the handle exists: a ResumeLayout(False) in designer code leaves the layout pending under Mono.</summary>
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            PerformLayout()
+        End Sub
+
         Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
             mStrip.Bounds = New Rectangle(0, 0, ClientSize.Width, StripHeight)
             MyBase.OnLayout(e)
@@ -663,10 +669,12 @@ Namespace Global.DevComponents.DotNetBar
                 Next
             End Sub
 
+            ''' <summary>A press on a header goes to its item; a press beside the headers is the ribbon's own MouseDown.</summary>
             Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
                 MyBase.OnMouseDown(e)
                 For Each h As KeyValuePair(Of BaseItem, Rectangle) In Headers()
-                    If Not h.Value.Contains(e.Location) OrElse Not h.Key.Enabled Then Continue For
+                    If Not h.Value.Contains(e.Location) Then Continue For
+                    If Not h.Key.Enabled Then Return
                     If TypeOf h.Key Is Office2007StartButton Then
                         If e.Button = MouseButtons.Left Then CType(h.Key, ButtonItem).PerformItemClick(Me, New Point(h.Value.Left, h.Value.Bottom))
                     Else
@@ -675,8 +683,9 @@ Namespace Global.DevComponents.DotNetBar
                         tab.RaiseMouseDown(e)
                         If e.Button = MouseButtons.Left Then tab.RaiseClick()
                     End If
-                    Exit For
+                    Return
                 Next
+                mRibbon.OnMouseDown(e)
             End Sub
         End Class
     End Class
