@@ -615,6 +615,8 @@ Partial Public Class Frm_AdvThicknessDataView
                 GrdView_Thicknesses(Colm, Row).Style.BackColor = CellColour
             Next
         Next
+        ' Mono does not size the columns of a grid filled while hidden, so both are sized here.
+        GrdView_Thicknesses.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCellsExceptHeader)
         GrdView_Thicknesses.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
 
     End Sub

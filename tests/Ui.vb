@@ -3,7 +3,7 @@ Imports System.Threading
 ''' <summary>
 ''' Runs test code on one STA thread with a message loop, as the program runs: the My.Forms
 ''' default instances belong to the thread that made them, so every test uses this thread.
-''' MsgBox calls are answered by CloseMessageBoxes, which records their texts.
+''' Modal boxes and dialogs are answered by Closer_Tick.
 ''' </summary>
 Public Module Ui
     Private Marshal As Control
@@ -52,15 +52,53 @@ Public Module Ui
         Loop
     End Sub
 
-    ''' <summary>Closes open message boxes with MessageAnswer and keeps their texts.</summary>
+    ''' <summary>Files the next file dialogs answer, in order; Nothing cancels one.</summary>
+    Public ReadOnly FileAnswers As New Queue(Of String)
+    Private ReadOnly FormAnswers As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+
+    ''' <summary>Runs Answer once on the next shown form of type T (a modal dialog, say).</summary>
+    Public Sub WhenShown(Of T As Form)(ByVal Answer As Action(Of T))
+        FormAnswers.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) Answer(CType(f, T))))
+    End Sub
+
+    Private Function Field(ByVal Target As Object, ByVal Name As String) As Object
+        Dim T = Target.GetType
+        Do Until T Is Nothing
+            Dim F = T.GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            If F IsNot Nothing Then Return F.GetValue(Target)
+            T = T.BaseType
+        Loop
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Answers what the code under test shows modally: message boxes with MessageAnswer (their
+    ''' texts are kept in Messages), file dialogs from FileAnswers, other forms by WhenShown.
+    ''' </summary>
     Private Sub Closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Closer.Tick
         For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
-            If F.GetType.Name = "MessageBoxForm" Then
+            If Not F.Visible Then Continue For
+            Dim Kind = F.GetType.Name
+            If Kind = "MessageBoxForm" Then
                 SyncLock Messages
-                    Messages.Add(F.Controls.Cast(Of Control).Select(Function(c) c.Text).Aggregate("", Function(a, b) a & " " & b) & " " & F.Text)
+                    Messages.Add(CStr(Field(F, "msgbox_text")))
                 End SyncLock
                 F.DialogResult = MessageAnswer
-                F.Close()
+            ElseIf Kind = "DialogForm" AndAlso TypeOf Field(F, "owner") Is FileDialog Then
+                Dim Dialog = Field(F, "owner")
+                Dim Answer = If(FileAnswers.Count > 0, FileAnswers.Dequeue, Nothing)
+                If Answer Is Nothing Then
+                    CType(Field(Dialog, "cancelButton"), Button).PerformClick()
+                Else
+                    CType(Field(Dialog, "fileNameComboBox"), ComboBox).Text = Answer
+                    CType(Field(Dialog, "openSaveButton"), Button).PerformClick()
+                End If
+            Else
+                Dim Match = FormAnswers.FirstOrDefault(Function(a) a.Key Is F.GetType)
+                If Match.Key IsNot Nothing Then
+                    FormAnswers.Remove(Match)
+                    Match.Value.Invoke(F)
+                End If
             End If
         Next
     End Sub
