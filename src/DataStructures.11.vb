@@ -411,8 +411,9 @@ Partial Public Module DataStructures
                     HexString = CStr(HexReading)
                 Else
                     ' From a file, field 3 is the four note characters as
-                    ' Construct_Measurements_String writes them.
-                    HexString = CurrPassLine(3)
+                    ' Construct_Measurements_String writes them, NotesLine(0) first, so they
+                    ' are reversed into the order read below.
+                    HexString = StrReverse(CurrPassLine(3))
                 End If
 
                 ' Short note strings are padded on the right with "0". For example, "21" becomes

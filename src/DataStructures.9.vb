@@ -370,8 +370,8 @@ ERROR_HANDLER:
         InspectionPlans(CurrIP).ISP_Settings.GroupID = SplitString(26)
 
         InspectionPlans(CurrIP).ISP_Settings.TimeSaved.hours = SplitString(27)
-        InspectionPlans(CurrIP).ISP_Settings.TimeSaved.hours = SplitString(28)
-        InspectionPlans(CurrIP).ISP_Settings.TimeSaved.hours = SplitString(29)
+        InspectionPlans(CurrIP).ISP_Settings.TimeSaved.minutes = SplitString(28)
+        InspectionPlans(CurrIP).ISP_Settings.TimeSaved.seconds = SplitString(29)
 
         InspectionPlans(CurrIP).ISP_Settings.DateSaved.Day = SplitString(30)
         InspectionPlans(CurrIP).ISP_Settings.DateSaved.Month = SplitString(31)

@@ -114,7 +114,7 @@ Partial Public Class Frm_AdvThicknessDataView
             CellValue = WBk_View_Mapping.ActiveWorksheet.Cells("A1")
             SpreadHeaderText = CellValue.Text
             If (SpreadHeaderText = InspectionPlanHeaderString) Then
-                CellValue = WBk_View_Mapping.ActiveWorksheet.Cells("B1")
+                CellValue = WBk_View_Mapping.ActiveWorksheet.Cells("C1")
                 SpreadVersion = CellValue.Text
                 ' Val reads only a leading number and gives 0 for text. A blank or non-numeric
                 ' version cell therefore passes this check.
@@ -375,6 +375,7 @@ Partial Public Class Frm_AdvThicknessDataView
             SetCell_to_Value(mWindow, "A1", My.Resources.RS_InspectionPlanHeaderString)
             SetCell_to_Value(mWindow, "B1", My.Resources.RS_WorkSheetVersionHeading)
             SetCell_to_Value(mWindow, "C1", My.Resources.RS_WorksheetVersion)
+            SetCell_to_Value(mWindow, "E1", InspectionPlans(Current_IP).ISP_Settings.GroupID)
             SetCell_to_Value(mWindow, "A3", My.Resources.RS_Location_Heading)
             SetCell_to_Value(mWindow, "B3", InspectionPlans(Current_IP).ISP_Settings.Location_ID)
             SetCell_to_Value(mWindow, "A4", My.Resources.RS_Location_Description)

@@ -127,6 +127,16 @@ Partial Public Class Frm_MainContainer
     End Sub
 
     ''' <summary>
+    ''' The chosen language's culture name is stored in the registry value Lang, which New reads
+    ''' at the next start. Cultures follows the order of the cmb_Languages items.
+    ''' </summary>
+    Private Sub cmb_Languages_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_Languages.SelectedIndexChanged
+        Dim Cultures() As String = {"en-GB", "fr-FR", "es-ES", "de-DE", "ru-RU", "hu-HU", "fi-FI", "zh-CN", "pt-PT"}
+        Dim setting As Boolean = WriteToRegistry(RegistryHive.LocalMachine, "SOFTWARE\Lansara\PRIRETRO\", "Lang", Cultures(cmb_Languages.SelectedIndex))
+        MsgBox(My.Resources.RS_Lang_ChangeMessage)
+    End Sub
+
+    ''' <summary>
     ''' The arguments are positional optionals. Each tab is shown only when its flag is True, so a
     ''' call with no arguments hides all six and DisplayMenuTabs(, True) shows only the waveform
     ''' tab.
@@ -197,6 +207,10 @@ Partial Public Class Frm_MainContainer
         CurrentDisplayed.Refresh()
     End Sub
 
+    Private Sub Btn_SaveExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_SaveExcel.Click
+        Frm_NumericThickness.Button1_Click(sender, e)
+    End Sub
+
     ''' <summary>
     ''' This reuses the transfer view in inspection-edit mode. The PC-to-device buttons are hidden,
     ''' and the plan list is refreshed before Show.
@@ -263,8 +277,10 @@ Partial Public Class Frm_MainContainer
         Cmb_InspectionPlans.Items.Add(Optiontitle)
     End Sub
 
-    Private Sub Cmb_InspectionPlans_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Frm_AdvThicknessDataView.Switch_to_Inspection_Plan(CInt(Cmb_InspectionPlans.SelectedText))
+    Private Sub Cmb_InspectionPlans_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmb_InspectionPlans.SelectedIndexChanged
+        ' The entry shows the plan's location, so the plan index comes from ItemsIndex as in
+        ' Btn_Display_Click; clearing the list on expand leaves no entry selected.
+        If Cmb_InspectionPlans.SelectedIndex >= 0 Then Frm_AdvThicknessDataView.Switch_to_Inspection_Plan(Cmb_InspectionPlans_ItemsIndex(Cmb_InspectionPlans.SelectedIndex))
     End Sub
 
     Public Sub Set_Btn_FBLFormat_State(ByVal State As Boolean)
@@ -282,7 +298,7 @@ Partial Public Class Frm_MainContainer
     Public Sub Set_Btn_ExportData_State(ByVal State As Boolean)
     End Sub
 
-    Private Sub Btn_Display_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Btn_Display_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Display.Click
         ' This needs a selected entry. SelectedIndex is the combo position used to look up the
         ' real plan index.
         Frm_AdvThicknessDataView.Switch_to_Inspection_Plan(Cmb_InspectionPlans_ItemsIndex(Cmb_InspectionPlans.SelectedIndex))
@@ -334,7 +350,7 @@ Partial Public Class Frm_MainContainer
         End If
     End Sub
 
-    Private Sub Cmb_InspectionPlans_ExpandChange(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Cmb_InspectionPlans_ExpandChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_InspectionPlans.ExpandChange
         Dim I As Integer
 
         ' The list is rebuilt each time the drop-down opens, so combo positions and ItemsIndex are
@@ -354,8 +370,12 @@ Partial Public Class Frm_MainContainer
         Frm_AdvThicknessDataView.Open_InspectionData()
     End Sub
 
-    Private Sub Btn_SaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_SaveFile.Click
+    Private Sub Btn_SaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_SaveFile.Click, Btn_SaveFile_IPOnly.Click, Btn_SaveInspectionPlan2.Click
         Frm_AdvThicknessDataView.Save_InspectionData()
+    End Sub
+
+    Private Sub Btn_SaveExcelFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_SaveExcelFile.Click
+        Frm_AdvThicknessDataView.Save_Merge_ExcelFile()
     End Sub
 
 
@@ -522,6 +542,20 @@ Partial Public Class Frm_MainContainer
         Save_DFDStruct_to_File()
     End Sub
 
+    ''' <summary>
+    ''' Superimposed is the single large view port; Quad View is ArrangeDuelView mode 1, four ports
+    ''' in a grid; Active View is mode 2, four thumbnails and the large port a double-click fills.
+    ''' </summary>
+    Private Sub Cmb_ViewMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmb_ViewMode.SelectedIndexChanged
+        If Cmb_ViewMode.SelectedItem Is CmbItem_Quad Then
+            Frm_PrireTroWaveform.DuelViewModeChange(True, 1)
+        ElseIf Cmb_ViewMode.SelectedItem Is Cmb_ItemActiveView Then
+            Frm_PrireTroWaveform.DuelViewModeChange(True, 2)
+        Else
+            Frm_PrireTroWaveform.DuelViewModeChange(False)
+        End If
+    End Sub
+
     Public Sub Save_DFDStruct_to_File(Optional ByVal CurrentIndex As Integer = 0)
         Dim filenameN As String = ""
 
@@ -656,8 +690,46 @@ Partial Public Class Frm_MainContainer
     Private Sub Btn_Clear_Plans_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ClearLoadedPlans.Click, Btn_Clear_Plans.Click
         ' Only Yes proceeds.
         If MsgBox(My.Resources.RS_ConfirmDelete, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            Redimention_InspectionPlans()
             Frm_TransferView.Refresh_PCTreeView()
         End If
+    End Sub
+
+    Private Sub Btn_DeleteAllAlogs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_DeleteAllAlogs.Click
+        If MsgBox(My.Resources.RS_Confirm_Alog_Delete_DFD, MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+            Frm_TransferView.ClearAll_DFDAlogs()
+        End If
+    End Sub
+
+    Private Sub Btn_DeleteAllPanels_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_DeleteAllPanels.Click
+        If MsgBox(My.Resources.RS_Confirm_Panel_Delete_DFD, MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+            Frm_TransferView.ClearAll_DFDPanels()
+        End If
+    End Sub
+
+    Private Sub Btn_DeleteBScans_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_DeleteBScans.Click
+        If MsgBox(My.Resources.RS_Confirm_BScan_Delete_DFD, MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+            Frm_TransferView.ClearAll_DFDBScans()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Clear_PC_Structure asks for confirmation itself. DataSet 1 is panels, 2 A-logs, 3 B-scans.
+    ''' </summary>
+    Private Sub Btn_Clear_PC_Panels_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Clear_PC_Panels.Click
+        Frm_TransferView.Clear_PC_Structure(1)
+    End Sub
+
+    Private Sub Btn_ClearPC_Alogs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ClearPC_Alogs.Click
+        Frm_TransferView.Clear_PC_Structure(2)
+    End Sub
+
+    Private Sub Btn_Clear_PC_BScans_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Clear_PC_BScans.Click
+        Frm_TransferView.Clear_PC_Structure(3)
+    End Sub
+
+    Private Sub Btn_QuickDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_QuickDownload.Click
+        Frm_TransferView.QuickDownload()
     End Sub
 
     Private Sub RBtn_FileOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_OpenIPCollection.Click

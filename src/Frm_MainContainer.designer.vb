@@ -29,6 +29,7 @@ Partial Class Frm_MainContainer
     Friend WithEvents RBar_AP_File As DevComponents.DotNetBar.RibbonBar
     Friend WithEvents Btn_FileOpen As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents Btn_FileSave As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Cmb_ViewMode As DevComponents.DotNetBar.ComboBoxItem
     Friend WithEvents Btn_InspectViewHome As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents RPan_DataTransfer As DevComponents.DotNetBar.RibbonPanel
     Friend WithEvents Rbar_Home As DevComponents.DotNetBar.RibbonBar
@@ -93,6 +94,7 @@ Partial Class Frm_MainContainer
         Me.RBar_AP_File = New DevComponents.DotNetBar.RibbonBar
         Me.Btn_FileOpen = New DevComponents.DotNetBar.ButtonItem
         Me.Btn_FileSave = New DevComponents.DotNetBar.ButtonItem
+        Me.Cmb_ViewMode = New DevComponents.DotNetBar.ComboBoxItem
         Me.Btn_InspectViewHome = New DevComponents.DotNetBar.ButtonItem
         Me.RPan_DataTransfer = New DevComponents.DotNetBar.RibbonPanel
         Me.Rbar_Home = New DevComponents.DotNetBar.RibbonBar
@@ -674,10 +676,10 @@ Partial Class Frm_MainContainer
         'RBar_AP_File
         '
         Me.RBar_AP_File.Dock = System.Windows.Forms.DockStyle.Left
-        Me.RBar_AP_File.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.Btn_FileOpen, Me.Btn_FileSave})
+        Me.RBar_AP_File.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.Btn_FileOpen, Me.Btn_FileSave, Me.Cmb_ViewMode})
         Me.RBar_AP_File.Location = New System.Drawing.Point(63, 0)
         Me.RBar_AP_File.Name = "RBar_AP_File"
-        Me.RBar_AP_File.Size = New System.Drawing.Size(90, 91)
+        Me.RBar_AP_File.Size = New System.Drawing.Size(210, 91)
         Me.RBar_AP_File.TabIndex = 1
         Me.RBar_AP_File.Text = "File"
         '
@@ -690,6 +692,14 @@ Partial Class Frm_MainContainer
         '
         Me.Btn_FileSave.Name = "Btn_FileSave"
         Me.Btn_FileSave.Text = "Save File"
+        '
+        'Cmb_ViewMode
+        '
+        Me.Cmb_ViewMode.ComboWidth = 110
+        Me.Cmb_ViewMode.DropDownHeight = 106
+        Me.Cmb_ViewMode.Items.AddRange(New Object() {Me.CmbItem_Super, Me.CmbItem_Quad, Me.Cmb_ItemActiveView})
+        Me.Cmb_ViewMode.Name = "Cmb_ViewMode"
+        Me.Cmb_ViewMode.Tooltip = "View mode of the waveform screen"
         '
         'RBar_Export
         '

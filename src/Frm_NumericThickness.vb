@@ -76,7 +76,7 @@ Uname:
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Public Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         'SAVE Data
         If Dlg_Savefile.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim Filename As String = Dlg_Savefile.FileName

@@ -65,7 +65,9 @@ Partial Public Class Frm_PrireTroWaveform
     End Sub
 
     Public Sub Quickprint(ByVal PrintType As Integer)
-        ' PrintType is passed through unchanged.
+        ' PrintType is passed through unchanged. The display is saved to the image file first, as
+        ' export_waveform does.
+        Capture_ASCAN("")
         WordModule.QuickPrintDocument(ReportData, PrintType)
     End Sub
 
@@ -274,7 +276,7 @@ Partial Public Class Frm_PrireTroWaveform
 
         Try
             'Create a Fixed Name File & Save
-            filename = Application.UserAppDataPath + "\ASCANIMAGE.bmp"
+            filename = IO.Path.Combine(Application.UserAppDataPath, "ASCANIMAGE.bmp")
             ' DrawToBitmap raises PictureBox1's Paint, so the image is whatever Refresh_Viewport
             ' draws at that moment.
             PictureBox1.DrawToBitmap(bmp, New Rectangle(0, 0, cWidth, cHeight))

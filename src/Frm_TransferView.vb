@@ -633,9 +633,9 @@ Public Class Frm_TransferView
         Dim DisplayText As String
         Dim index As Int32
         Max_Plans = 100
-        LstView_DFDMem.Items.Clear()
         LstView_DFDMem.VirtualListSize = 0
         LstView_DFDMem.VirtualMode = False
+        LstView_DFDMem.Items.Clear()
         For index = 1 To Max_Plans
             If ValidDFDInsplan(index).IsValid Then
                 'Yes so lets see if it is empty
@@ -879,7 +879,8 @@ Public Class Frm_TransferView
         Dim IDItem As ListViewItem.ListViewSubItem
         Dim AlogDateItem As ListViewItem.ListViewSubItem
 
-        Max_Bscans = Models.GetMaxBScans
+        ' The PC B-scan array was sized at start, before the model was known.
+        Max_Bscans = PCDataFile(0).DFDBScan.GetUpperBound(0)
         LstView_PCMem.Items.Clear()
         SelectedFileIndex = 0
         ' << Only file 0 will be searched
@@ -1032,7 +1033,7 @@ Public Class Frm_TransferView
         Status = ""
         PlanUploadCount = 0
         DFDTransferIndex = 0
-        AppGlobals.Download_ProgressBar = AppGlobals.Transfer_ProgressBar
+        AppGlobals.Download_ProgressBar = Pbar_Download
         Dim index As Int32
         If Frm_MainContainer.Get_DFDConnected_State = True Then
             Pnl_Progress.Visible = True
@@ -1222,7 +1223,7 @@ Public Class Frm_TransferView
         Status = ""
         Dim temp_Item As Int32
         temp_Item = 0
-        AppGlobals.Download_ProgressBar = AppGlobals.Transfer_ProgressBar
+        AppGlobals.Download_ProgressBar = Pbar_Download
         Frm_MainContainer.Set_RBar_Active(Frm_MainContainer.RPan_DataTransfer, False)
         DFDTransferIndices = LstView_DFDMem.SelectedIndices
 

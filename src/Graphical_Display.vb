@@ -284,8 +284,8 @@ Module Graphical_Display
                     Else
                         ' Example: min 80, max 100, Divider 2 and height 340 give hf 1.7 and Y =
                         ' 340 - 45*1.7 = 263.5, stored as 264.
-                        Y = height - (((minVals(count).Value + maxVals(count).Value) / 2 / Divider) * hf)
-                        Y1 = height - (((minVals(count + 1).Value + maxVals(count + 1).Value) / 2 / Divider) * hf)
+                        Y = height - (((Val(minVals(count).Value) + Val(maxVals(count).Value)) / 2 / Divider) * hf)
+                        Y1 = height - (((Val(minVals(count + 1).Value) + Val(maxVals(count + 1).Value)) / 2 / Divider) * hf)
                     End If
 
                     ' When the other end is inside the plot, a start below the baseline is pulled
@@ -648,11 +648,11 @@ Module Graphical_Display
                                 ' AVGYValEnd belongs to the current point and AVGYValStart to the
                                 ' next one. Example: min 60, max 80, height 340 and hf 1.7 give
                                 ' 340 - 70*1.7 = 221, drawn at 221 + indent.
-                                AVGYValEnd = height - ((DFD.AVG.AvgCurveImage.minVals(counter).Value + DFD.AVG.AvgCurveImage.maxVals(counter).Value) / 2 * hf)
-                                AVGYValStart = height - ((DFD.AVG.AvgCurveImage.minVals(counter + 1).Value + DFD.AVG.AvgCurveImage.maxVals(counter + 1).Value) / 2 * hf)
+                                AVGYValEnd = height - ((Val(DFD.AVG.AvgCurveImage.minVals(counter).Value) + Val(DFD.AVG.AvgCurveImage.maxVals(counter).Value)) / 2 * hf)
+                                AVGYValStart = height - ((Val(DFD.AVG.AvgCurveImage.minVals(counter + 1).Value) + Val(DFD.AVG.AvgCurveImage.maxVals(counter + 1).Value)) / 2 * hf)
                             Else
-                                AVGYValEnd = height - ((DFD.AVG.AvgCurveImage.minVals(counter).Value + DFD.AVG.AvgCurveImage.maxVals(counter).Value) / 2 * hf)
-                                AVGYValStart = height - ((DFD.AVG.AvgCurveImage.minVals(counter + 1).Value + DFD.AVG.AvgCurveImage.maxVals(counter + 1).Value) / 2 * hf)
+                                AVGYValEnd = height - ((Val(DFD.AVG.AvgCurveImage.minVals(counter).Value) + Val(DFD.AVG.AvgCurveImage.maxVals(counter).Value)) / 2 * hf)
+                                AVGYValStart = height - ((Val(DFD.AVG.AvgCurveImage.minVals(counter + 1).Value) + Val(DFD.AVG.AvgCurveImage.maxVals(counter + 1).Value)) / 2 * hf)
                             End If
 
                             If (AVGYValEnd > 0) Or (AVGYValStart > 0) Then

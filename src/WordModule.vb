@@ -193,6 +193,7 @@ Module WordModule
         Dlg_FileSave = New SaveFileDialog
         Dlg_FileSave.Filter = "Word Documents (*.doc)|*.doc"
         If Dlg_FileSave.ShowDialog() <> DialogResult.OK Then
+            PrintMsgOnQuitDocument = False
             Word.Quit(WdSaveOptions.wdDoNotSaveChanges)
             Return False
         End If

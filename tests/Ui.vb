@@ -87,11 +87,12 @@ Public Module Ui
             ElseIf Kind = "DialogForm" AndAlso TypeOf Field(F, "owner") Is FileDialog Then
                 Dim Dialog = Field(F, "owner")
                 Dim Answer = If(FileAnswers.Count > 0, FileAnswers.Dequeue, Nothing)
+                ' Clicked after this tick, so a box the dialog raises is answered by the next one.
                 If Answer Is Nothing Then
-                    CType(Field(Dialog, "cancelButton"), Button).PerformClick()
+                    F.BeginInvoke(New MethodInvoker(AddressOf CType(Field(Dialog, "cancelButton"), Button).PerformClick))
                 Else
                     CType(Field(Dialog, "fileNameComboBox"), ComboBox).Text = Answer
-                    CType(Field(Dialog, "openSaveButton"), Button).PerformClick()
+                    F.BeginInvoke(New MethodInvoker(AddressOf CType(Field(Dialog, "openSaveButton"), Button).PerformClick))
                 End If
             Else
                 Dim Match = FormAnswers.FirstOrDefault(Function(a) a.Key Is F.GetType)
