@@ -817,7 +817,7 @@ Public Class Frm_TransferView
         Try
 
             If SelectedViewType = 2 Then
-                LstView_DFDMem.Items.Clear()
+                If Not LstView_DFDMem.VirtualMode Then LstView_DFDMem.Items.Clear()
                 LstView_DFDMem.VirtualMode = True
 
                 LstView_DFDMem.VirtualListSize = Max_Alogs

@@ -592,6 +592,8 @@ Public Class TransferTests
         Ui.Run(Sub()
                    Main.Show()
                    Try
+                       Transfer.ReInitialise_ValidDFDPanels()
+                       Transfer.ReInitialise_ValidDFDALogs()
                        Process_Advanced_PanelList("ANZ" & GS & "1" & RS & "WELD A" & RS & "0" & GS & "4" & RS & "PLATE" & RS & "0" & GS & "6" & RS & "TWO FIELDS")
                        Process_Advanced_AlogList("AWZ" & GS & "2" & RS & "WELD2" & GS & "3" & RS & "THREE" & RS & "0")
                        Assert.Equal({True, False, False, True, False, False}, Enumerable.Range(1, 6).Select(Function(i) Transfer.GetValidDFDPanelsState(i)))
