@@ -414,9 +414,10 @@ Public Class DataViewTests
     End Sub
 
     ''' <summary>
-    ''' Job: the Block Location view lists the plan's places column by column (plan, column, row,
-    ''' probe zero, velocity, thickness; N/A where there is no reading) and exports them to .xls; the
-    ''' plan tree's menu lists every plan (a single-column plan once per row) and exports comma text.
+    ''' Job: the Block Location view (its ribbon button scrolled into the window) lists the plan's
+    ''' places column by column (plan, column, row, probe zero, velocity, thickness; N/A where there
+    ''' is no reading) and exports them to .xls; the plan tree's menu lists every plan (a
+    ''' single-column plan once per row) and exports comma text.
     ''' </summary>
     <Fact>
     Public Sub BlockLocations_ExportToExcelAndCommaText()
@@ -424,7 +425,14 @@ Public Class DataViewTests
         Try
             OpenView("dataview.sic", "BOILER A")
             Ui.Run(Sub()
-                       Main.Btn_BLNView.RaiseClick()
+                       Dim Table = AllControls(Main).OfType(Of Button).First(Function(b) b.Text = Main.Btn_BLNView.Text)
+                       Dim Bars = Table.Parent
+                       Do Until TypeOf Bars Is DevComponents.DotNetBar.RibbonPanel
+                           Bars = Bars.Parent
+                       Loop
+                       CType(Bars, ScrollableControl).AutoScrollPosition = New Point(Bars.Width, 0)
+                       Assert.True(Main.ClientRectangle.Contains(Main.PointToClient(Table.PointToScreen(New Point(Table.Width \ 2, Table.Height \ 2)))))
+                       Table.PerformClick()
                        Assert.True(View.Grp_FBLConver.Visible)
                        Ui.FileAnswers.Enqueue(Path.Combine(Folder, "boiler.xls"))
                        View.Btn_ExportBlockLocation.PerformClick()

@@ -261,6 +261,36 @@ Public Class WaveformTests
     End Sub
 
     ''' <summary>
+    ''' Every calibration tab a record shows is reached by clicks on the tab strip at the screen's
+    ''' size: on its header, once the navigation box at the strip's right end has brought it in.
+    ''' </summary>
+    <Fact>
+    Public Sub CalibrationTabs_EachReachedByClicksOnTheStrip()
+        Ui.Run(Sub()
+                   Try
+                       Dim Wave = ShowWaveform()
+                       OpenFile(Data("alog_dac.dfd"))
+                       Dim Tabs = Wave.Tab_CalibrationData
+                       Dim Strip = Tabs.Controls.Cast(Of Control).First(Function(c) Not TypeOf c Is DevComponents.DotNetBar.TabControlPanel)
+                       Dim Shown = Tabs.Tabs.Where(Function(t) t.Visible).Select(Function(t) t.Text).ToList
+                       Dim Reached As New List(Of String)
+                       Dim Press = Sub(X As Integer) Raise(Strip, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, X, 12, 0))
+                       For Each Turn In Shown
+                           For X = 2 To Strip.Width - 40 Step 6
+                               Press(X)
+                               Dim Tab = Tabs.Tabs(Tabs.SelectedTabIndex)
+                               If Tab.AttachedControl.Visible And Not Reached.Contains(Tab.Text) Then Reached.Add(Tab.Text)
+                           Next
+                           Press(Strip.Width - 4)
+                       Next
+                       Assert.Equal(Shown, Reached)
+                   Finally
+                       GoHome()
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>
     ''' TranslateLine: AS and PS both start an A-log record in the next free slot, BS a B-scan;
     ''' lines before the first start are dropped; an empty value reads as 0 except for the note
     ''' tags; UU keeps its commas; SGE is a tag; unknown tags are skipped. A non-numeric MF stops

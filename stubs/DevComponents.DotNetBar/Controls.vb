@@ -115,25 +115,170 @@ Namespace Global.DevComponents.DotNetBar
     End Class
 
     ''' <summary>
+    ''' A control with a strip of headers along its top over the area its other controls fill: the
+    ''' base of TabControl and RibbonControl, which each add their own strip.
+    ''' </summary>
+    Public MustInherit Class HeaderedControl
+        Inherits Control
+
+        Private mStripHeight As Integer
+        Private mStrip As Control
+
+        Friend Sub New(ByVal StripHeight As Integer)
+            mStripHeight = StripHeight
+        End Sub
+
+        Friend Sub AddStrip(ByVal Strip As Control)
+            mStrip = Strip
+            Controls.Add(Strip)
+        End Sub
+
+        Friend ReadOnly Property Strip As Control
+            Get
+                Return mStrip
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property DisplayRectangle As Rectangle
+            Get
+                Return New Rectangle(0, mStripHeight, ClientSize.Width, Math.Max(0, ClientSize.Height - mStripHeight))
+            End Get
+        End Property
+
+        ''' <summary>Lays out once the handle exists: a ResumeLayout(False) in designer code leaves the layout pending under Mono.</summary>
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            PerformLayout()
+        End Sub
+
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            mStrip.Bounds = New Rectangle(0, 0, ClientSize.Width, mStripHeight)
+            MyBase.OnLayout(e)
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' The strip of a HeaderedControl: a header for each item (of type T) that HeaderWidth gives a
+    ''' width, in a row from Start with Gap between them, for its Owner. A press on a header goes to OnHeaderDown,
+    ''' one beside them to OnStripDown. Where Navigates is set and the headers do not fit, a
+    ''' navigation box at the right end scrolls them a header at a time.
+    ''' </summary>
+    Friend MustInherit Class HeaderStrip(Of TOwner As HeaderedControl, T)
+        Inherits Control
+
+        Private Const NavWidth As Integer = 34
+        Protected Owner As TOwner
+        Private mStart As Integer
+        Private mGap As Integer
+        Private mFirst As Integer
+
+        Public Sub New(ByVal Owner As TOwner, ByVal Start As Integer, ByVal Gap As Integer)
+            Me.Owner = Owner
+            mStart = Start
+            mGap = Gap
+            SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
+        End Sub
+
+        Protected MustOverride Function Items() As IEnumerable(Of T)
+        ''' <summary>The width of the item's header, or 0 for an item that has none.</summary>
+        Protected MustOverride Function HeaderWidth(ByVal Item As T) As Integer
+        Protected MustOverride Sub PaintHeader(ByVal g As Graphics, ByVal Item As T, ByVal r As Rectangle)
+        Protected MustOverride Sub OnHeaderDown(ByVal Item As T, ByVal r As Rectangle, ByVal e As MouseEventArgs)
+
+        Protected Overridable Sub OnStripDown(ByVal e As MouseEventArgs)
+        End Sub
+
+        Protected Overridable ReadOnly Property Navigates As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Private Function AllHeaders() As List(Of KeyValuePair(Of T, Rectangle))
+            Dim l As New List(Of KeyValuePair(Of T, Rectangle))
+            Dim x As Integer = mStart
+            For Each it As T In Items()
+                Dim w As Integer = HeaderWidth(it)
+                If w = 0 Then Continue For
+                l.Add(New KeyValuePair(Of T, Rectangle)(it, New Rectangle(x, 2, w, Height - 2)))
+                x += w + mGap
+            Next
+            Return l
+        End Function
+
+        Private Function Navigating(ByVal All As List(Of KeyValuePair(Of T, Rectangle))) As Boolean
+            Return Navigates AndAlso All.Count > 0 AndAlso All(All.Count - 1).Value.Right > Width
+        End Function
+
+        ''' <summary>The headers shown: all of them, or with the navigation box those from the first scrolled to that fit before it.</summary>
+        Private Function Headers() As List(Of KeyValuePair(Of T, Rectangle))
+            Dim All As List(Of KeyValuePair(Of T, Rectangle)) = AllHeaders()
+            If Not Navigating(All) Then Return All
+            mFirst = Math.Min(mFirst, All.Count - 1)
+            Dim l As New List(Of KeyValuePair(Of T, Rectangle))
+            Dim Shift As Integer = All(mFirst).Value.Left - mStart
+            For i As Integer = mFirst To All.Count - 1
+                Dim r As Rectangle = All(i).Value
+                r.Offset(-Shift, 0)
+                If r.Right > Width - NavWidth Then Exit For
+                l.Add(New KeyValuePair(Of T, Rectangle)(All(i).Key, r))
+            Next
+            Return l
+        End Function
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            For Each h As KeyValuePair(Of T, Rectangle) In Headers()
+                PaintHeader(e.Graphics, h.Key, h.Value)
+            Next
+            If Navigating(AllHeaders()) Then
+                Dim x As Integer = Width - NavWidth + 4, y As Integer = Height \ 2
+                e.Graphics.FillPolygon(SystemBrushes.ControlText, {New Point(x + 10, y - 5), New Point(x + 10, y + 5), New Point(x + 4, y)})
+                e.Graphics.FillPolygon(SystemBrushes.ControlText, {New Point(x + 18, y - 5), New Point(x + 18, y + 5), New Point(x + 24, y)})
+            End If
+        End Sub
+
+        ''' <summary>A press on the navigation box's left or right half scrolls the headers a header back or on.</summary>
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            Dim All As List(Of KeyValuePair(Of T, Rectangle)) = AllHeaders()
+            If Navigating(All) AndAlso e.X >= Width - NavWidth Then
+                If e.X < Width - NavWidth \ 2 Then
+                    mFirst = Math.Max(0, mFirst - 1)
+                ElseIf Headers().Count < All.Count - mFirst Then
+                    mFirst += 1
+                End If
+                Invalidate()
+                Return
+            End If
+            For Each h As KeyValuePair(Of T, Rectangle) In Headers()
+                If h.Value.Contains(e.Location) Then
+                    OnHeaderDown(h.Key, h.Value, e)
+                    Return
+                End If
+            Next
+            OnStripDown(e)
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' A strip of the visible tabs over the selected tab's AttachedControl; the attached controls
-    ''' of the other tabs are hidden.
+    ''' of the other tabs are hidden. The FixedWithNavigationBox layout scrolls the tabs with a navigation box.
     ''' </summary>
     Public Class TabControl
-        Inherits Control
+        Inherits HeaderedControl
         Implements ISupportInitialize
 
-        Private Const StripHeight As Integer = 24
-        Private mStrip As TabStrip
         Private mIndex As Integer = -1
         Private mInit As Boolean
 
         Public Event SelectedTabChanged As EventHandler
 
         Public Sub New()
+            MyBase.New(24)
             SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             Tabs = New TabsCollection(Me)
-            mStrip = New TabStrip(Me)
-            Controls.Add(mStrip)
+            AddStrip(New TabStrip(Me))
         End Sub
 
         Public ReadOnly Property Tabs As TabsCollection
@@ -164,26 +309,9 @@ Namespace Global.DevComponents.DotNetBar
             LayoutTabs()
         End Sub
 
-        Public Overrides ReadOnly Property DisplayRectangle As Rectangle
-            Get
-                Return New Rectangle(0, StripHeight, ClientSize.Width, Math.Max(0, ClientSize.Height - StripHeight))
-            End Get
-        End Property
-
         Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
             MyBase.OnControlAdded(e)
-            If e.Control IsNot mStrip Then e.Control.Dock = DockStyle.Fill
-        End Sub
-
-        ''' <summary>Lays out once the handle exists: a ResumeLayout(False) in designer code leaves the layout pending under Mono.</summary>
-        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
-            MyBase.OnHandleCreated(e)
-            PerformLayout()
-        End Sub
-
-        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
-            mStrip.Bounds = New Rectangle(0, 0, ClientSize.Width, StripHeight)
-            MyBase.OnLayout(e)
+            If e.Control IsNot Strip Then e.Control.Dock = DockStyle.Fill
         End Sub
 
         ''' <summary>Shows the selected tab's control (the first visible tab's when the selected one is hidden).</summary>
@@ -200,56 +328,57 @@ Namespace Global.DevComponents.DotNetBar
             For i As Integer = 0 To Tabs.Count - 1
                 If Tabs(i).AttachedControl IsNot Nothing Then Tabs(i).AttachedControl.Visible = (i = mIndex)
             Next
-            mStrip.Invalidate()
+            Strip.Invalidate()
         End Sub
 
+        ''' <summary>The headers of the visible tabs, by index.</summary>
         Private Class TabStrip
-            Inherits Control
-
-            Private mTabs As TabControl
+            Inherits HeaderStrip(Of TabControl, Integer)
 
             Public Sub New(ByVal Tabs As TabControl)
-                mTabs = Tabs
-                SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
+                MyBase.New(Tabs, 1, 0)
             End Sub
 
-            Private Function Headers() As List(Of KeyValuePair(Of Integer, Rectangle))
-                Dim l As New List(Of KeyValuePair(Of Integer, Rectangle))
-                Dim x As Integer = 1
-                For i As Integer = 0 To mTabs.Tabs.Count - 1
-                    If Not mTabs.Tabs(i).Visible Then Continue For
-                    Dim w As Integer = TextRenderer.MeasureText(mTabs.Tabs(i).Text & " ", HeaderFont(i)).Width + 14
-                    l.Add(New KeyValuePair(Of Integer, Rectangle)(i, New Rectangle(x, 2, w, Height - 2)))
-                    x += w
+            Protected Overrides Function Items() As IEnumerable(Of Integer)
+                Dim l As New List(Of Integer)
+                For i As Integer = 0 To Owner.Tabs.Count - 1
+                    If Owner.Tabs(i).Visible Then l.Add(i)
                 Next
                 Return l
             End Function
 
+            Protected Overrides Function HeaderWidth(ByVal i As Integer) As Integer
+                Return TextRenderer.MeasureText(Owner.Tabs(i).Text & " ", HeaderFont(i)).Width + 14
+            End Function
+
+            Protected Overrides ReadOnly Property Navigates As Boolean
+                Get
+                    Return Owner.TabLayoutType = eTabLayoutType.FixedWithNavigationBox
+                End Get
+            End Property
+
             Private Function HeaderFont(ByVal i As Integer) As Font
-                If i = mTabs.SelectedTabIndex AndAlso mTabs.SelectedTabFont IsNot Nothing Then Return mTabs.SelectedTabFont
+                If i = Owner.SelectedTabIndex AndAlso Owner.SelectedTabFont IsNot Nothing Then Return Owner.SelectedTabFont
                 Return Font
             End Function
 
             Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-                MyBase.OnPaint(e)
                 e.Graphics.DrawLine(SystemPens.ControlDark, 0, Height - 1, Width, Height - 1)
-                For Each h As KeyValuePair(Of Integer, Rectangle) In Headers()
-                    Dim r As Rectangle = h.Value
-                    If h.Key = mTabs.SelectedTabIndex Then
-                        e.Graphics.FillRectangle(SystemBrushes.Window, r)
-                    Else
-                        e.Graphics.FillRectangle(SystemBrushes.Control, New Rectangle(r.X, r.Y + 2, r.Width, r.Height - 3))
-                    End If
-                    e.Graphics.DrawRectangle(SystemPens.ControlDark, New Rectangle(r.X, r.Y, r.Width, r.Height))
-                    TextRenderer.DrawText(e.Graphics, mTabs.Tabs(h.Key).Text, HeaderFont(h.Key), r, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
-                Next
+                MyBase.OnPaint(e)
             End Sub
 
-            Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
-                MyBase.OnMouseDown(e)
-                For Each h As KeyValuePair(Of Integer, Rectangle) In Headers()
-                    If h.Value.Contains(e.Location) Then mTabs.SelectedTabIndex = h.Key
-                Next
+            Protected Overrides Sub PaintHeader(ByVal g As Graphics, ByVal i As Integer, ByVal r As Rectangle)
+                If i = Owner.SelectedTabIndex Then
+                    g.FillRectangle(SystemBrushes.Window, r)
+                Else
+                    g.FillRectangle(SystemBrushes.Control, New Rectangle(r.X, r.Y + 2, r.Width, r.Height - 3))
+                End If
+                g.DrawRectangle(SystemPens.ControlDark, New Rectangle(r.X, r.Y, r.Width, r.Height))
+                TextRenderer.DrawText(g, Owner.Tabs(i).Text, HeaderFont(i), r, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+            End Sub
+
+            Protected Overrides Sub OnHeaderDown(ByVal i As Integer, ByVal r As Rectangle, ByVal e As MouseEventArgs)
+                Owner.SelectedTabIndex = i
             End Sub
         End Class
     End Class

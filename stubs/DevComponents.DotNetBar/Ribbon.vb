@@ -70,6 +70,14 @@ Namespace Global.DevComponents.DotNetBar
             HostControl.Enabled = mEnabled
         End Sub
 
+        ''' <summary>Gives the host the item's Text and Enabled and a size fitting the text, Margin wider.</summary>
+        Friend Sub FitHost(ByVal Margin As Integer)
+            HostControl.Text = Text
+            HostControl.Enabled = Enabled
+            Dim t As Size = MeasureText(Text, HostControl.Font)
+            HostControl.Size = New Size(t.Width + Margin, t.Height + 8)
+        End Sub
+
         Friend Function GetHost() As Control
             If HostControl Is Nothing Then
                 HostControl = CreateHost()
@@ -348,12 +356,8 @@ Namespace Global.DevComponents.DotNetBar
         End Function
 
         Friend Overrides Sub UpdateHost()
-            Dim c As CheckBox = CType(HostControl, CheckBox)
-            c.Text = Text
-            c.Enabled = Enabled
-            c.Checked = mChecked
-            Dim t As Size = MeasureText(Text, c.Font)
-            c.Size = New Size(t.Width + 24, t.Height + 8)
+            CType(HostControl, CheckBox).Checked = mChecked
+            FitHost(24)
         End Sub
     End Class
 
@@ -365,10 +369,7 @@ Namespace Global.DevComponents.DotNetBar
         End Function
 
         Friend Overrides Sub UpdateHost()
-            HostControl.Text = Text
-            HostControl.Enabled = Enabled
-            Dim t As Size = MeasureText(Text, HostControl.Font)
-            HostControl.Size = New Size(t.Width + 6, t.Height + 8)
+            FitHost(6)
         End Sub
     End Class
 
@@ -459,6 +460,21 @@ Namespace Global.DevComponents.DotNetBar
     ''' <summary>Holds the RibbonBars of one tab.</summary>
     Public Class RibbonPanel
         Inherits Panel
+
+        ''' <summary>Bars wider than the window scroll into reach.</summary>
+        Public Sub New()
+            AutoScroll = True
+        End Sub
+
+        ''' <summary>Scrolls over the bars' own width: Mono measures the scrolled area before it docks them.</summary>
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            Dim w As Integer = 0
+            For Each c As Control In Controls
+                If c.Visible Then w += c.Width
+            Next
+            If AutoScrollMinSize.Width <> w Then AutoScrollMinSize = New Size(w, 0)
+        End Sub
     End Class
 
     ''' <summary>A group of items with its caption (Text) under them; its width follows its items.</summary>
@@ -527,17 +543,15 @@ Namespace Global.DevComponents.DotNetBar
     ''' RibbonPanel.
     ''' </summary>
     Public Class RibbonControl
-        Inherits Control
+        Inherits HeaderedControl
 
-        Private Const StripHeight As Integer = 26
-        Private mStrip As TabStrip
         Private mSelected As RibbonTabItem
         Private mScheme As Rendering.eOffice2007ColorScheme
 
         Public Sub New()
+            MyBase.New(26)
             Items = New SubItemsCollection(Nothing, Me)
-            mStrip = New TabStrip(Me)
-            Controls.Add(mStrip)
+            AddStrip(New TabStrip(Me))
             Dock = DockStyle.Top
             Height = 150
             Office2007ColorTable = Rendering.eOffice2007ColorScheme.Blue
@@ -564,22 +578,16 @@ Namespace Global.DevComponents.DotNetBar
                 mScheme = value
                 Select Case value
                     Case Rendering.eOffice2007ColorScheme.Silver
-                        BackColor = Color.FromArgb(221, 224, 230) : ForeColor = Color.Black : mStrip.BackColor = Color.FromArgb(200, 204, 212)
+                        BackColor = Color.FromArgb(221, 224, 230) : ForeColor = Color.Black : Strip.BackColor = Color.FromArgb(200, 204, 212)
                     Case Rendering.eOffice2007ColorScheme.Black
-                        BackColor = Color.FromArgb(90, 90, 90) : ForeColor = Color.White : mStrip.BackColor = Color.FromArgb(45, 45, 45)
+                        BackColor = Color.FromArgb(90, 90, 90) : ForeColor = Color.White : Strip.BackColor = Color.FromArgb(45, 45, 45)
                     Case Rendering.eOffice2007ColorScheme.VistaGlass
-                        BackColor = Color.FromArgb(226, 236, 247) : ForeColor = Color.Black : mStrip.BackColor = Color.FromArgb(168, 196, 228)
+                        BackColor = Color.FromArgb(226, 236, 247) : ForeColor = Color.Black : Strip.BackColor = Color.FromArgb(168, 196, 228)
                     Case Else
-                        BackColor = Color.FromArgb(213, 228, 246) : ForeColor = Color.Black : mStrip.BackColor = Color.FromArgb(171, 202, 240)
+                        BackColor = Color.FromArgb(213, 228, 246) : ForeColor = Color.Black : Strip.BackColor = Color.FromArgb(171, 202, 240)
                 End Select
                 Invalidate(True)
             End Set
-        End Property
-
-        Public Overrides ReadOnly Property DisplayRectangle As Rectangle
-            Get
-                Return New Rectangle(0, StripHeight, ClientSize.Width, Math.Max(0, ClientSize.Height - StripHeight))
-            End Get
         End Property
 
         Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
@@ -588,17 +596,6 @@ Namespace Global.DevComponents.DotNetBar
                 e.Control.Dock = DockStyle.Fill
                 LayoutTabs()
             End If
-        End Sub
-
-        ''' <summary>Lays out once the handle exists: a ResumeLayout(False) in designer code leaves the layout pending under Mono.</summary>
-        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
-            MyBase.OnHandleCreated(e)
-            PerformLayout()
-        End Sub
-
-        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
-            mStrip.Bounds = New Rectangle(0, 0, ClientSize.Width, StripHeight)
-            MyBase.OnLayout(e)
         End Sub
 
         ''' <summary>Shows the selected tab's panel (the first visible tab when none is chosen) and hides the others.</summary>
@@ -614,78 +611,62 @@ Namespace Global.DevComponents.DotNetBar
             For Each c As Control In Controls
                 If TypeOf c Is RibbonPanel Then c.Visible = mSelected IsNot Nothing AndAlso mSelected.Panel Is c
             Next
-            mStrip.Invalidate()
+            Strip.Invalidate()
         End Sub
 
         ''' <summary>Draws the start button and the tab headers, and takes their mouse clicks.</summary>
         Private Class TabStrip
-            Inherits Control
-
-            Private mRibbon As RibbonControl
+            Inherits HeaderStrip(Of RibbonControl, BaseItem)
 
             Public Sub New(ByVal Ribbon As RibbonControl)
-                mRibbon = Ribbon
-                SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
+                MyBase.New(Ribbon, 2, 2)
             End Sub
 
-            ''' <summary>The header rectangles of the start button and the visible tabs.</summary>
-            Private Function Headers() As List(Of KeyValuePair(Of BaseItem, Rectangle))
-                Dim l As New List(Of KeyValuePair(Of BaseItem, Rectangle))
-                Dim x As Integer = 2
-                For Each it As BaseItem In mRibbon.Items
-                    If Not it.Visible Then Continue For
-                    Dim w As Integer
-                    If TypeOf it Is Office2007StartButton Then
-                        w = Math.Max(50, BaseItem.MeasureText(it.Text, Font).Width + 16)
-                    ElseIf TypeOf it Is RibbonTabItem Then
-                        w = BaseItem.MeasureText(it.Text, Font).Width + 18
-                    Else
-                        Continue For
-                    End If
-                    l.Add(New KeyValuePair(Of BaseItem, Rectangle)(it, New Rectangle(x, 2, w, Height - 2)))
-                    x += w + 2
-                Next
-                Return l
+            Protected Overrides Function Items() As IEnumerable(Of BaseItem)
+                Return Owner.Items
             End Function
 
-            Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-                MyBase.OnPaint(e)
-                For Each h As KeyValuePair(Of BaseItem, Rectangle) In Headers()
-                    Dim r As Rectangle = h.Value
-                    If TypeOf h.Key Is Office2007StartButton Then
-                        Using b As New SolidBrush(Color.FromArgb(236, 140, 40))
-                            e.Graphics.FillRectangle(b, New Rectangle(r.X, r.Y, r.Width, r.Height - 3))
+            ''' <summary>The header width of the start button or a visible tab.</summary>
+            Protected Overrides Function HeaderWidth(ByVal it As BaseItem) As Integer
+                If Not it.Visible Then Return 0
+                If TypeOf it Is Office2007StartButton Then Return Math.Max(50, BaseItem.MeasureText(it.Text, Font).Width + 16)
+                If TypeOf it Is RibbonTabItem Then Return BaseItem.MeasureText(it.Text, Font).Width + 18
+                Return 0
+            End Function
+
+            Protected Overrides Sub PaintHeader(ByVal g As Graphics, ByVal it As BaseItem, ByVal r As Rectangle)
+                If TypeOf it Is Office2007StartButton Then
+                    Using b As New SolidBrush(Color.FromArgb(236, 140, 40))
+                        g.FillRectangle(b, New Rectangle(r.X, r.Y, r.Width, r.Height - 3))
+                    End Using
+                    TextRenderer.DrawText(g, If(it.Text = "", "Menu", it.Text), Font, r, Color.White, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                Else
+                    If it Is Owner.SelectedRibbonTabItem Then
+                        Using b As New SolidBrush(Owner.BackColor)
+                            g.FillRectangle(b, r)
                         End Using
-                        TextRenderer.DrawText(e.Graphics, If(h.Key.Text = "", "Menu", h.Key.Text), Font, r, Color.White, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
-                    Else
-                        If h.Key Is mRibbon.SelectedRibbonTabItem Then
-                            Using b As New SolidBrush(mRibbon.BackColor)
-                                e.Graphics.FillRectangle(b, r)
-                            End Using
-                            e.Graphics.DrawLines(SystemPens.ControlDark, {New Point(r.Left, r.Bottom), New Point(r.Left, r.Top), New Point(r.Right, r.Top), New Point(r.Right, r.Bottom)})
-                        End If
-                        TextRenderer.DrawText(e.Graphics, h.Key.Text, Font, r, If(h.Key.Enabled, mRibbon.ForeColor, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                        g.DrawLines(SystemPens.ControlDark, {New Point(r.Left, r.Bottom), New Point(r.Left, r.Top), New Point(r.Right, r.Top), New Point(r.Right, r.Bottom)})
                     End If
-                Next
+                    TextRenderer.DrawText(g, it.Text, Font, r, If(it.Enabled, Owner.ForeColor, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                End If
             End Sub
 
-            ''' <summary>A press on a header goes to its item; a press beside the headers is the ribbon's own MouseDown.</summary>
-            Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
-                MyBase.OnMouseDown(e)
-                For Each h As KeyValuePair(Of BaseItem, Rectangle) In Headers()
-                    If Not h.Value.Contains(e.Location) Then Continue For
-                    If Not h.Key.Enabled Then Return
-                    If TypeOf h.Key Is Office2007StartButton Then
-                        If e.Button = MouseButtons.Left Then CType(h.Key, ButtonItem).PerformItemClick(Me, New Point(h.Value.Left, h.Value.Bottom))
-                    Else
-                        Dim tab As RibbonTabItem = CType(h.Key, RibbonTabItem)
-                        If e.Button = MouseButtons.Left Then mRibbon.SelectedRibbonTabItem = tab
-                        tab.RaiseMouseDown(e)
-                        If e.Button = MouseButtons.Left Then tab.RaiseClick()
-                    End If
-                    Return
-                Next
-                mRibbon.OnMouseDown(e)
+            ''' <summary>A press on a header goes to its item.</summary>
+            Protected Overrides Sub OnHeaderDown(ByVal it As BaseItem, ByVal r As Rectangle, ByVal e As MouseEventArgs)
+                If Not it.Enabled Then Return
+                If TypeOf it Is Office2007StartButton Then
+                    If e.Button = MouseButtons.Left Then CType(it, ButtonItem).PerformItemClick(Me, New Point(r.Left, r.Bottom))
+                Else
+                    Dim tab As RibbonTabItem = CType(it, RibbonTabItem)
+                    If e.Button = MouseButtons.Left Then Owner.SelectedRibbonTabItem = tab
+                    tab.RaiseMouseDown(e)
+                    If e.Button = MouseButtons.Left Then tab.RaiseClick()
+                End If
+            End Sub
+
+            ''' <summary>A press beside the headers is the ribbon's own MouseDown.</summary>
+            Protected Overrides Sub OnStripDown(ByVal e As MouseEventArgs)
+                Owner.OnMouseDown(e)
             End Sub
         End Class
     End Class
