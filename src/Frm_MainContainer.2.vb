@@ -290,12 +290,15 @@ Partial Public Class Frm_MainContainer
     End Sub
 
     Public Sub Set_Btn_SaveIPState(ByVal State As Boolean)
+        SetButtonState(Btn_SaveIP, DataFunctions.VIEW_STATE.View_Disabled, State)
     End Sub
 
     Public Sub Set_Btn_SaveFile_State(ByVal State As Boolean)
+        SetButtonState(Btn_SaveFile, DataFunctions.VIEW_STATE.View_Disabled, State)
     End Sub
 
     Public Sub Set_Btn_ExportData_State(ByVal State As Boolean)
+        SetButtonState(Btn_ExportData, DataFunctions.VIEW_STATE.View_Disabled, State)
     End Sub
 
     Private Sub Btn_Display_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Display.Click

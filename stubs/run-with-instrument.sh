@@ -7,7 +7,8 @@
 # Environment: PORT (link name, default COM3), WORKDIR (the program's working directory, default
 #   the program's output folder), INSTRUMENT_LOG (default instrument.log in WORKDIR),
 #   INSTRUMENT_DATA (default stubs/Instrument/data).
-# Builds the LD_PRELOAD shim and the stand-in when missing or older than their sources, and the
+# Builds the LD_PRELOAD shim, the shell32 stand-in (libshell32.so, found on LD_LIBRARY_PATH) and
+# the stand-in instrument when missing or older than their sources, and the
 # program when missing. socat is stopped and the link removed on exit.
 
 stubs=$(cd "$(dirname "$0")" && pwd)
@@ -31,6 +32,10 @@ if [ ! -f "$shim" ] || [ "$stubs/ptyshim.c" -nt "$shim" ]; then
     mkdir -p "$stubs/bin"
     gcc -shared -fPIC -o "$shim" "$stubs/ptyshim.c" -ldl || exit 1
 fi
+if [ ! -f "$stubs/bin/libshell32.so" ] || [ "$stubs/shell32.c" -nt "$stubs/bin/libshell32.so" ]; then
+    mkdir -p "$stubs/bin"
+    gcc -shared -fPIC -o "$stubs/bin/libshell32.so" "$stubs/shell32.c" || exit 1
+fi
 if [ ! -f "$instrument" ] || [ -n "$(find "$stubs/Instrument" -maxdepth 1 \( -name '*.vb' -o -name '*.vbproj' \) -newer "$instrument")" ]; then
     dotnet build "$stubs/Instrument/Instrument.vbproj" -nologo -v q || exit 1
 fi
@@ -52,7 +57,7 @@ done
 echo "Stand-in instrument '$identity' on $workdir/$port -> $(readlink "$workdir/$port"), log $INSTRUMENT_LOG"
 
 if [ -z "$DISPLAY" ]; then
-    xvfb-run -a env LD_PRELOAD="$shim" MONO_IOMAP=all mono "$app/ZALNOTIX.exe" "$@"
+    xvfb-run -a env LD_PRELOAD="$shim" LD_LIBRARY_PATH="$stubs/bin" MONO_IOMAP=all mono "$app/ZALNOTIX.exe" "$@"
 else
-    env LD_PRELOAD="$shim" MONO_IOMAP=all mono "$app/ZALNOTIX.exe" "$@"
+    env LD_PRELOAD="$shim" LD_LIBRARY_PATH="$stubs/bin" MONO_IOMAP=all mono "$app/ZALNOTIX.exe" "$@"
 fi

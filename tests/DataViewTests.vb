@@ -149,7 +149,8 @@ Public Class DataViewTests
     ''' <summary>
     ''' Job: pick a plan downloaded from the instrument. A double-click in the plan tree shows that
     ''' plan's readings under its labels; the ribbon's plan list, filled as it drops down, switches to
-    ''' the chosen plan, as its Display button does; the B-scan the instrument holds draws.
+    ''' the chosen plan, as its Display button does; the B-scan the instrument holds draws. Save Plan
+    ''' File, Build Plan Workbook and Merge into Workbook are off until a plan is picked.
     ''' </summary>
     <Fact>
     Public Sub PickPlan_FromTreeAndRibbonList_GridShowsItsReadings()
@@ -162,7 +163,10 @@ Public Class DataViewTests
                        Main.Btn_InspectHome.RaiseClick()
                        MyProject.Forms.Frm_PrireTroHomePage.Btn_Off_Thickness.PerformClick()
 
+                       Dim PlanButtons = Function() {Main.Btn_SaveFile.Enabled, Main.Btn_SaveIP.Enabled, Main.Btn_ExportData.Enabled}
+                       Assert.Equal({False, False, False}, PlanButtons())
                        DoubleClickPlan("PIPE 7")
+                       Assert.Equal({True, True, True}, PlanButtons())
                        Assert.Equal({"6.31|6.28|6.3|6.25", "6.12|5.98|6.05|6.1", "|||"}, GridText())
                        Assert.Equal("W", View.GrdView_Thicknesses.Columns(3).HeaderText)
                        Assert.Equal("MID", View.GrdView_Thicknesses.Rows(1).HeaderCell.Value)
@@ -452,7 +456,8 @@ Public Class DataViewTests
 
     ''' <summary>
     ''' Job: the range view's Copy to Clipboard and the grid's menu copy the grid and keep its
-    ''' picture in Grid.bmp; the grid's menu exports it as a SpreadsheetML workbook on the desktop.
+    ''' picture in Grid.bmp; the grid's menu exports it as a SpreadsheetML workbook on the desktop
+    ''' and has shell32 open it.
     ''' (Mono's grid leaves the headers out of the copied text and its clipboard does not hand the
     ''' copy back to the same program, so the picture is what is read back; the program names it
     ''' with a backslash, which Mono's picture files keep in the name.)
@@ -488,13 +493,11 @@ Public Class DataViewTests
                        Assert.True(View.CtxMenu_GridRight.Visible)
                        View.CopyGridToClipboardToolStripMenuItem.PerformClick()
                        Assert.True(Copied())
-                       Try
-                           View.ExportToExcelToolStripMenuItem.PerformClick()
-                       Catch Opening As DllNotFoundException
-                           ' The workbook is written, then opened with the desktop's program for it
-                           ' through shell32, which is not here.
-                       End Try
+                       File.Delete("shell32.log")
+                       View.ExportToExcelToolStripMenuItem.PerformClick()
                        View.CtxMenu_GridRight.Close()
+                       ' The workbook is written, then handed to shell32's stand-in to open.
+                       Assert.Equal({"Open " & Desktop & "\exportedData.xls"}, File.ReadAllLines("shell32.log"))
                        Dim Xml = File.ReadAllText(Exported)
                        Assert.Contains("<ss:Data ss:Type=""String"">S</ss:Data>", Xml)
                        Assert.Contains("<ss:Data ss:Type=""String"">26.1</ss:Data>", Xml)
