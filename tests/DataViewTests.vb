@@ -1,6 +1,5 @@
 Imports System.Drawing
 Imports System.Globalization
-Imports System.Reflection
 Imports ZALNOTIX.My
 Imports Texts = ZALNOTIX.My.Resources.Resources
 
@@ -63,11 +62,6 @@ Public Class DataViewTests
         Finally
             Instrument.Disconnect()
         End Try
-    End Sub
-
-    ''' <summary>What the control raises when the user acts on it (its protected OnX method).</summary>
-    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
-        Target.GetType().GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, New Object() {Args})
     End Sub
 
     Private Shared Function Press(ByVal Button As MouseButtons, Optional ByVal At As Point = Nothing) As MouseEventArgs

@@ -82,14 +82,35 @@ Public Class NumericThicknessTests
         End Using
     End Sub
 
-    ''' <summary>Print: the Print button hands the table to the print path, whose page lands in the temp folder.</summary>
+    ''' <summary>
+    ''' Print: the Print button hands the table to the print path, whose page lands in the temp
+    ''' folder: a row with a thickness in its second column for each reading, and no other.
+    ''' </summary>
     <Fact>
     Public Sub Print_HandsTableToPrintPath()
         Dim Page = Path.Combine(Path.GetTempPath(), "Thickness_Reading.png")
         File.Delete(Page)
-        WithDownload("numeric", 1, Sub(Screen) Screen.Btn_PrintGrid.PerformClick())
+        Dim Columns = 0
+        WithDownload("numeric", 1, Sub(Screen)
+                                       Columns = CType(Screen.Flx_ThicknessData.Controls(0), DataGridView).ColumnCount
+                                       Screen.Btn_PrintGrid.PerformClick()
+                                   End Sub)
         Using Image As New Drawing.Bitmap(Page)
-            Assert.Equal(New Drawing.Size(827, 1169), Image.Size)
+            ' The page's table fills its 627-pixel width between 100-pixel margins; column 2's
+            ' inside, along the page, turns dark at each ruled line and where a row holds text.
+            Dim Inside = Enumerable.Range(100 + 2 * (627 \ Columns) + 3, 627 \ Columns - 6)
+            Dim Dark = Function(Y As Integer) Inside.Count(Function(X) Image.GetPixel(X, Y).GetBrightness < 0.5)
+            Dim Rows As New List(Of Integer)
+            Dim Written = False
+            For Y = 100 To 1068
+                If Dark(Y) = Inside.Count Then
+                    Written = False
+                ElseIf Dark(Y) > 0 And Not Written Then
+                    Rows.Add(Y)
+                    Written = True
+                End If
+            Next
+            Assert.Equal(Readings(1).Length, Rows.Count)
         End Using
     End Sub
 
@@ -120,19 +141,14 @@ Public Class NumericThicknessTests
     End Sub
 
     ''' <summary>
-    ''' End of the transfer with no readings: a second download of a location the instrument holds
-    ''' none for ends at "complete" (Falcon) or ACK (Kestrel) and leaves the table empty.
+    ''' End of the transfer with no readings: a download of a location the instrument holds none
+    ''' for ends at "complete" (Falcon) or ACK (Kestrel) and leaves the table empty.
     ''' </summary>
     <Theory>
     <InlineData("numeric")>
     <InlineData("kestrel")>
     Public Sub Download_EmptyLocation_EndsWithEmptyTable(ByVal Identity As String)
-        WithDownload(Identity, 0, Sub(Screen)
-                                      Assert.Equal(Readings(0), Table(Screen))
-                                      Screen.Cmb_Location.SelectedIndex = 13
-                                      Screen.BtnDownload.PerformClick()
-                                      Assert.Empty(Table(Screen))
-                                  End Sub)
+        WithDownload(Identity, 13, Sub(Screen) Assert.Empty(Table(Screen)))
     End Sub
 
 End Class

@@ -60,11 +60,6 @@ Public Class TransferTests
         End Try
     End Sub
 
-    ''' <summary>What the control raises when the user acts on it (its protected OnX method).</summary>
-    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
-        Target.GetType().GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, New Object() {Args})
-    End Sub
-
     ''' <summary>The message boxes shown since the transfer screen opened, in order.</summary>
     Private Shared Sub AssertMessages(ByVal ParamArray Texts() As String)
         Assert.Equal(Texts, Ui.Messages)

@@ -61,7 +61,8 @@ Public Module Ui
         FormAnswers.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) Answer(CType(f, T))))
     End Sub
 
-    Private Function Field(ByVal Target As Object, ByVal Name As String) As Object
+    ''' <summary>A field of Target's class or of a class it derives from, public or not.</summary>
+    Public Function Field(ByVal Target As Object, ByVal Name As String) As Object
         Dim T = Target.GetType
         Do Until T Is Nothing
             Dim F = T.GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
@@ -70,6 +71,11 @@ Public Module Ui
         Loop
         Return Nothing
     End Function
+
+    ''' <summary>What the control raises when the user acts on it (its protected OnX method).</summary>
+    Public Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Target, New Object() {Args})
+    End Sub
 
     ''' <summary>
     ''' Answers what the code under test shows modally: message boxes with MessageAnswer (their

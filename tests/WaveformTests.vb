@@ -463,11 +463,6 @@ Public Class WaveformTests
         Return True
     End Function
 
-    ''' <summary>Calls a control's protected On... method, as the user's mouse does.</summary>
-    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Target, New Object() {e})
-    End Sub
-
     ''' <summary>The stand-in instrument's working set, KEY=value lines of its settings.txt.</summary>
     Private Shared Function InstrumentSettings() As Dictionary(Of String, String)
         Dim Settings As New Dictionary(Of String, String)

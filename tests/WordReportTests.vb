@@ -164,16 +164,6 @@ Public Class WordReportTests
         GetType(Ui).GetMethod("WhenShown").MakeGenericMethod(Kind).Invoke(Nothing, {OnForm})
     End Sub
 
-    Private Shared Function Field(ByVal Target As Object, ByVal Name As String) As Object
-        Dim T = Target.GetType
-        Do Until T Is Nothing
-            Dim F = T.GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-            If F IsNot Nothing Then Return F.GetValue(Target)
-            T = T.BaseType
-        Loop
-        Return Nothing
-    End Function
-
     ''' <summary>The program's start, the waveform screen shown and alog_dac.dfd opened on it.</summary>
     Private Shared Function ShowWaveform() As Frm_MainContainer
         Ui.Messages.Clear()
