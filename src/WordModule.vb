@@ -177,8 +177,8 @@ Module WordModule
     ''' <summary>
     ''' Starts Word. When Quick, the caller makes its own document from the template; otherwise
     ''' this asks where to keep the report (Dlg_FileSave → fName) and makes it from the template
-    ''' with the company name in the footer. True when Word runs and, unless Quick, a document is
-    ''' open.
+    ''' with the company name in the footer and the chosen logo, if any, in the header. True when
+    ''' Word runs and, unless Quick, a document is open.
     ''' </summary>
     Public Function Create_WordDocument(ByVal Quick As Boolean) As Boolean
         Dim TemplatePath As String = My.Settings.TemplatePath
@@ -212,6 +212,10 @@ Module WordModule
         Word.ActiveWindow.ActivePane.View.SeekView = WdSeekView.wdSeekCurrentPageFooter
         Word.ActiveWindow.Selection.ParagraphFormat.Alignment = WdParagraphAlignment.wdAlignParagraphCenter
         Word.ActiveWindow.Selection.TypeText(My.Settings.CompanyName)
+        If My.Settings.Logopath <> "" Then
+            Word.ActiveWindow.ActivePane.View.SeekView = WdSeekView.wdSeekCurrentPageHeader
+            Word.ActiveWindow.Selection.InlineShapes.AddPicture(My.Settings.Logopath)
+        End If
         Word.ActiveWindow.ActivePane.View.SeekView = WdSeekView.wdSeekMainDocument
         Word_Document_Open = True
         Return True

@@ -345,7 +345,7 @@ Module comms_module
         System.Threading.Thread.Sleep(40)
 
 
-        If RS232_SerialPort.IsOpen = 0 Then Exit Function
+        If RS232_SerialPort Is Nothing OrElse RS232_SerialPort.IsOpen = 0 Then Exit Function
 
 
         ' ALM, ARM and AMF get an extra half-second pause before sending, on top of the 40 ms
@@ -629,7 +629,10 @@ Module comms_module
     Public Function Read_Data_Buffer()
         Dim rec_d As String
         rec_d = ""
-        If DataBuffer.r_freshdata = False AndAlso RS232_SerialPort.BytesToRead > 0 Then SerialPort1_DataReceived(RS232_SerialPort, Nothing)
+        Try
+            If DataBuffer.r_freshdata = False AndAlso RS232_SerialPort.BytesToRead > 0 Then SerialPort1_DataReceived(RS232_SerialPort, Nothing)
+        Catch ex As Exception
+        End Try
         If DataBuffer.r_freshdata = True Then
             rec_d = DataBuffer.Read_Received()
         Else

@@ -115,12 +115,23 @@ Public Class InstrumentLinkTests
 
     ''' <summary>
     ''' Licence key: the home page's D-Series button and the Settings tab's button show the entry
-    ''' screen; the key goes out with WZE and the refusal is shown; Close returns home.
+    ''' screen; the key goes out with WZE and the refusal is shown; Close returns home. Before any
+    ''' connect (no serial port yet, as at the program's start) OK shows the refusal too.
     ''' </summary>
     <Fact>
     Public Sub LicenceKey_SentAndRefused_CloseReturnsHome()
         Try
-            Ui.Run(Sub() MyProject.Forms.Frm_MainContainer.Show())
+            GetType(comms_module).GetProperty("RS232_SerialPort", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
+            Ui.Run(Sub()
+                       Dim Main = MyProject.Forms.Frm_MainContainer
+                       Main.Show()
+                       Ui.Messages.Clear()
+                       Main.Btn_LicenceKeyEntry.RaiseClick()
+                       MyProject.Forms.Frm_LicenceEntry.Txt_Licencekey.Text = "7F3A-91C2"
+                       MyProject.Forms.Frm_LicenceEntry.OK_Button.PerformClick()
+                       Assert.Equal({"Error Licence :- 7F3A-91C2 Not Accepted"}, Ui.Messages)
+                       Main.Btn_CloseLiceneKey.RaiseClick()
+                   End Sub)
             Instrument.Connect("plan")
             Ui.Run(Sub()
                        Dim Main = MyProject.Forms.Frm_MainContainer

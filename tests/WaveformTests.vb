@@ -192,6 +192,7 @@ Public Class WaveformTests
                        Assert.Equal(Settings("RG"), Wave.Lbl_Range.Text)
                        Assert.Equal(Settings("VL"), Wave.Lbl_Velocity.Text)
                        Assert.Equal(Settings("SA"), Wave.Lbl_G1_Start.Text)
+                       Assert.Equal("200V", Wave.Lbl_Volts.Text)
                        Assert.Equal("", Wave.Txt_Label.Text)
                        ' Scheme 1 of the instrument: white background.
                        Assert.Equal(Color.White.ToArgb, Picture(Wave.PictureBox1).GetPixel(2, 2).ToArgb)

@@ -59,17 +59,24 @@ Public Class WordReportTests
     End Sub
 
     ''' <summary>
-    ''' Create Document asks where to keep the report and makes it; Export puts the shown A-scan
-    ''' picture and the record's calibration values in; View opens it; Close saves it and quits
-    ''' Word, which says the document is closed.
+    ''' Create Document asks where to keep the report and makes it, with the chosen logo in its
+    ''' header; Export puts the shown A-scan picture and the record's calibration values in; View
+    ''' opens it and a second Export adds to it; Close saves it and quits Word, which says the
+    ''' document is closed.
     ''' </summary>
     <Fact>
     Public Sub CreateExportViewClose_SavesReportWithPictureAndCalibration()
         Dim Report = Path.Combine(Path.GetTempPath(), "wordreport-" & Guid.NewGuid.ToString("N") & ".doc")
+        Dim Logo = Path.ChangeExtension(Report, ".bmp")
+        Dim Saved = MySettings.Default.Logopath
         Dim Closed As Boolean = False
         Ui.Run(Sub()
                    Dim Main = MyProject.Forms.Frm_MainContainer
                    Try
+                       Using B As New Bitmap(8, 8)
+                           B.Save(Logo)
+                       End Using
+                       MySettings.Default.Logopath = Logo
                        ShowWaveform()
                        Assert.True(Main.RBar_Export.Visible And Main.Rbar_QuickPrint.Visible)
                        Ui.FileAnswers.Enqueue(Report)
@@ -77,14 +84,21 @@ Public Class WordReportTests
                        Assert.True(File.Exists(Report))
                        Main.Btn_ExportDocument.RaiseClick()
                        Main.RBtn_ViewDoc.RaiseClick()
+                       Main.Btn_ExportDocument.RaiseClick()
                        Assert.Empty(Ui.Messages)
                        Main.Btn_CloseDocument.RaiseClick()
                        Closed = True
                        Assert.Equal({"Current Word Document Closed"}, Ui.Messages)
-                       HoldsWaveform(File.ReadAllText(Report))
+                       Dim Html = File.ReadAllText(Report)
+                       HoldsWaveform(Html)
+                       Assert.Equal(2, Html.Split({">Label: WELD1<"}, StringSplitOptions.None).Length - 1)
+                       ' The logo stands in the header part, before the body.
+                       Assert.Contains(";base64," & Convert.ToBase64String(File.ReadAllBytes(Logo)) & """", Html.Substring(0, Html.IndexOf("<div class=""body"">")))
                    Finally
                        If Not Closed Then Main.Btn_CloseDocument.RaiseClick()
+                       MySettings.Default.Logopath = Saved
                        File.Delete(Report)
+                       File.Delete(Logo)
                        GoHome()
                    End Try
                End Sub)

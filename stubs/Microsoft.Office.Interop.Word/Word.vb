@@ -102,8 +102,13 @@ Namespace Microsoft.Office.Interop.Word
             Return Opened(New Document(Me, Path.Combine(Path.GetTempPath(), "Document" & Created & ".doc")))
         End Function
 
-        ''' <summary>The document of that file; it starts empty and is written back only once changed.</summary>
+        ''' <summary>The document of that file: the one already open, as Word hands it back, or else a new one that starts empty and is written back only once changed.</summary>
         Public Function Open(ByVal FileName As Object) As Document
+            Dim doc As Document = List.Find(Function(d) d.FullName = Path.GetFullPath(CStr(FileName)))
+            If doc IsNot Nothing Then
+                Active = doc
+                Return doc
+            End If
             Return Opened(New Document(Me, Path.GetFullPath(CStr(FileName))))
         End Function
 
