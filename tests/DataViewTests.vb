@@ -49,6 +49,21 @@ Public Class DataViewTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' OpenView with dataview.sic and Plan (with nothing when Plan is Nothing), then Job on the UI
+    ''' thread with a new empty folder for the files it writes; then CloseView, the folder removed.
+    ''' </summary>
+    Private Shared Sub InView(ByVal Plan As String, ByVal Job As Action(Of String))
+        Dim Folder = NewFolder()
+        Try
+            If Plan Is Nothing Then OpenView() Else OpenView("dataview.sic", Plan)
+            Ui.Run(Sub() Job(Folder))
+        Finally
+            CloseView()
+            Directory.Delete(Folder, True)
+        End Try
+    End Sub
+
     ''' <summary>Home page again, every plan cleared, the instrument disconnected.</summary>
     Private Shared Sub CloseView()
         Try
@@ -148,42 +163,38 @@ Public Class DataViewTests
     ''' </summary>
     <Fact>
     Public Sub PickPlan_FromTreeAndRibbonList_GridShowsItsReadings()
-        Try
-            OpenView()
-            Ui.Run(Sub()
-                       Main.Btn_InspectViewHome.RaiseClick()
-                       MyProject.Forms.Frm_PrireTroHomePage.Btn_InspectTransfer.PerformClick()
-                       MyProject.Forms.Frm_TransferView.Btn_DFD_PC_All.PerformClick()
-                       Main.Btn_InspectHome.RaiseClick()
-                       MyProject.Forms.Frm_PrireTroHomePage.Btn_Off_Thickness.PerformClick()
+        InView(Nothing,
+               Sub(Folder)
+                   Main.Btn_InspectViewHome.RaiseClick()
+                   MyProject.Forms.Frm_PrireTroHomePage.Btn_InspectTransfer.PerformClick()
+                   MyProject.Forms.Frm_TransferView.Btn_DFD_PC_All.PerformClick()
+                   Main.Btn_InspectHome.RaiseClick()
+                   MyProject.Forms.Frm_PrireTroHomePage.Btn_Off_Thickness.PerformClick()
 
-                       Dim PlanButtons = Function() {Main.Btn_SaveFile.Enabled, Main.Btn_SaveIP.Enabled, Main.Btn_ExportData.Enabled}
-                       Assert.Equal({False, False, False}, PlanButtons())
-                       DoubleClickPlan("PIPE 7")
-                       Assert.Equal({True, True, True}, PlanButtons())
-                       Assert.Equal({"6.31|6.28|6.3|6.25", "6.12|5.98|6.05|6.1", "|||"}, GridText())
-                       Assert.Equal("W", View.GrdView_Thicknesses.Columns(3).HeaderText)
-                       Assert.Equal("MID", View.GrdView_Thicknesses.Rows(1).HeaderCell.Value)
+                   Dim PlanButtons = Function() {Main.Btn_SaveFile.Enabled, Main.Btn_SaveIP.Enabled, Main.Btn_ExportData.Enabled}
+                   Assert.Equal({False, False, False}, PlanButtons())
+                   DoubleClickPlan("PIPE 7")
+                   Assert.Equal({True, True, True}, PlanButtons())
+                   Assert.Equal({"6.31|6.28|6.3|6.25", "6.12|5.98|6.05|6.1", "|||"}, GridText())
+                   Assert.Equal("W", View.GrdView_Thicknesses.Columns(3).HeaderText)
+                   Assert.Equal("MID", View.GrdView_Thicknesses.Rows(1).HeaderCell.Value)
 
-                       Dim List = AllControls(Main).OfType(Of ComboBox).First(Function(c) c.Items Is Main.Cmb_InspectionPlans.Items)
-                       Raise(List, "OnDropDown", EventArgs.Empty)
-                       Assert.Equal({"TANK 1", "PIPE 7", "VESSEL 3"}, List.Items.Cast(Of String).ToArray())
-                       List.SelectedIndex = 0
-                       Raise(List, "OnDropDownClosed", EventArgs.Empty)
-                       Assert.Equal({"12.52|12.48|11.97", "12.5|4.8|12.44"}, GridText())
+                   Dim List = AllControls(Main).OfType(Of ComboBox).First(Function(c) c.Items Is Main.Cmb_InspectionPlans.Items)
+                   Raise(List, "OnDropDown", EventArgs.Empty)
+                   Assert.Equal({"TANK 1", "PIPE 7", "VESSEL 3"}, List.Items.Cast(Of String).ToArray())
+                   List.SelectedIndex = 0
+                   Raise(List, "OnDropDownClosed", EventArgs.Empty)
+                   Assert.Equal({"12.52|12.48|11.97", "12.5|4.8|12.44"}, GridText())
 
-                       DoubleClickPlan("VESSEL 3")
-                       Main.Btn_Display.RaiseClick()
-                       Assert.Equal({"12.52|12.48|11.97", "12.5|4.8|12.44"}, GridText())
+                   DoubleClickPlan("VESSEL 3")
+                   Main.Btn_Display.RaiseClick()
+                   Assert.Equal({"12.52|12.48|11.97", "12.5|4.8|12.44"}, GridText())
 
-                       ClickCell(1, 1)
-                       Assert.True(View.Pic_BScanViewPort.Visible)
-                       Assert.Equal("50", View.Txt_Sc_Range.Text)
-                       Assert.True(Draws(View.Pic_BScanViewPort, Function(c) c.R > 200 AndAlso c.G < 50))
-                   End Sub)
-        Finally
-            CloseView()
-        End Try
+                   ClickCell(1, 1)
+                   Assert.True(View.Pic_BScanViewPort.Visible)
+                   Assert.Equal("50", View.Txt_Sc_Range.Text)
+                   Assert.True(Draws(View.Pic_BScanViewPort, Function(c) c.R > 200 AndAlso c.G < 50))
+               End Sub)
     End Sub
 
     ''' <summary>
@@ -193,9 +204,9 @@ Public Class DataViewTests
     ''' </summary>
     <Fact>
     Public Sub Views_ScanMinMaxRange_ColourTheGrid()
-        Try
-            OpenView("dataview.sic", "BOILER A")
-            Ui.Run(Sub()
+        InView("BOILER A",
+               Sub(Folder)
+                   Try
                        Assert.Equal({Color.LightSteelBlue, Color.LightCyan, Color.LightSteelBlue, Color.LightSteelBlue, Color.LightGreen, Color.Empty},
                                     {CellColour(0, 0), CellColour(1, 0), CellColour(2, 0), CellColour(0, 1), CellColour(1, 1), CellColour(2, 1)})
 
@@ -214,11 +225,10 @@ Public Class DataViewTests
                        PickColour(View.Txt_Rangebox4, Color.Purple)
                        Assert.Equal(Color.Purple.ToArgb(), View.Txt_Rangebox4.BackColor.ToArgb())
                        Assert.Equal(Color.Purple.ToArgb(), CellColour(0, 0).ToArgb())
-                   End Sub)
-        Finally
-            Ui.Run(Sub() PickColour(View.Txt_Rangebox4, Color.FromArgb(255, 180, 180)))
-            CloseView()
-        End Try
+                   Finally
+                       PickColour(View.Txt_Rangebox4, Color.FromArgb(255, 180, 180))
+                   End Try
+               End Sub)
     End Sub
 
     ''' <summary>
@@ -228,35 +238,31 @@ Public Class DataViewTests
     ''' </summary>
     <Fact>
     Public Sub RangeBands_AutoRangeLabelsAndEditedLimits()
-        Try
-            OpenView("dataview.sic", "BOILER A")
-            Ui.Run(Sub()
-                       Main.Btn_RangeView.RaiseClick()
-                       View.Txt_RangeboxMax.Text = "30"
-                       View.Txt_RangeboxMin.Text = "10"
-                       View.Btn_AutoRange.PerformClick()
-                       Assert.Equal({"> 30", "28 - 30", "12 - 14", "10 - 12", "< 10"},
-                                    {View.Txt_RangeboxMax.Text, View.Txt_Rangebox10.Text, View.Txt_Rangebox2.Text, View.Txt_Rangebox1.Text, View.Txt_RangeboxMin.Text})
-                       Assert.Equal({Color.FromArgb(255, 230, 230), Color.FromArgb(255, 55, 55), Color.Yellow}, {CellColour(0, 0), CellColour(2, 0), CellColour(1, 1)})
+        InView("BOILER A",
+               Sub(Folder)
+                   Main.Btn_RangeView.RaiseClick()
+                   View.Txt_RangeboxMax.Text = "30"
+                   View.Txt_RangeboxMin.Text = "10"
+                   View.Btn_AutoRange.PerformClick()
+                   Assert.Equal({"> 30", "28 - 30", "12 - 14", "10 - 12", "< 10"},
+                                {View.Txt_RangeboxMax.Text, View.Txt_Rangebox10.Text, View.Txt_Rangebox2.Text, View.Txt_Rangebox1.Text, View.Txt_RangeboxMin.Text})
+                   Assert.Equal({Color.FromArgb(255, 230, 230), Color.FromArgb(255, 55, 55), Color.Yellow}, {CellColour(0, 0), CellColour(2, 0), CellColour(1, 1)})
 
-                       Raise(View.Txt_Rangebox2, "OnMouseClick", Press(MouseButtons.Left))
-                       Assert.Equal("14", View.Txt_Rangebox2.Text)
-                       View.Txt_Rangebox2.Text = "12.5"
-                       Raise(View.Txt_Rangebox2, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
-                       Assert.Equal({"12 - 12.5", "12.5 - 16"}, {View.Txt_Rangebox2.Text, View.Txt_Rangebox3.Text})
-                       Assert.Equal({Color.FromArgb(255, 205, 205), Color.FromArgb(255, 230, 230)}, {CellColour(0, 0), CellColour(1, 0)})
+                   Raise(View.Txt_Rangebox2, "OnMouseClick", Press(MouseButtons.Left))
+                   Assert.Equal("14", View.Txt_Rangebox2.Text)
+                   View.Txt_Rangebox2.Text = "12.5"
+                   Raise(View.Txt_Rangebox2, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
+                   Assert.Equal({"12 - 12.5", "12.5 - 16"}, {View.Txt_Rangebox2.Text, View.Txt_Rangebox3.Text})
+                   Assert.Equal({Color.FromArgb(255, 205, 205), Color.FromArgb(255, 230, 230)}, {CellColour(0, 0), CellColour(1, 0)})
 
-                       View.Txt_Rangebox2.Text = "20"
-                       Raise(View.Txt_Rangebox2, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
-                       Assert.Equal("12 - 12.5", View.Txt_Rangebox2.Text)
+                   View.Txt_Rangebox2.Text = "20"
+                   Raise(View.Txt_Rangebox2, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
+                   Assert.Equal("12 - 12.5", View.Txt_Rangebox2.Text)
 
-                       View.Txt_RangeboxMax.Text = "thick"
-                       View.Btn_AutoRange.PerformClick()
-                       Assert.Equal("Max Value entered is not Numeric - Please Check Value", Ui.Messages.Last())
-                   End Sub)
-        Finally
-            CloseView()
-        End Try
+                   View.Txt_RangeboxMax.Text = "thick"
+                   View.Btn_AutoRange.PerformClick()
+                   Assert.Equal("Max Value entered is not Numeric - Please Check Value", Ui.Messages.Last())
+               End Sub)
     End Sub
 
     ''' <summary>
@@ -266,40 +272,36 @@ Public Class DataViewTests
     ''' </summary>
     <Fact>
     Public Sub ClickReading_ShowsWaveformCalibrationAndNotes()
-        Try
-            OpenView("dataview.sic", "BOILER A")
-            Ui.Run(Sub()
-                       ClickCell(1, 0)
-                       Assert.True(View.Grp_ScanDetails.Visible)
-                       Assert.True(View.Pic_AlogViewPort.Visible)
-                       Assert.Equal({"12.48", "30", "42", "5.0Mhz", "Positive", "--"},
-                                    {View.Txt_Thickness.Text, View.Txt_Sc_Range.Text, View.Txt_Sc_Gain.Text, View.Txt_Sc_Frequency.Text, View.Txt_ScG1_Mode.Text, View.Txt_Sc_Notes1.Text})
-                       Assert.True(Draws(View.Pic_AlogViewPort, Function(c) c.G > 200 AndAlso c.R > 100 AndAlso c.R < 200 AndAlso c.B < 200))
+        InView("BOILER A",
+               Sub(Folder)
+                   ClickCell(1, 0)
+                   Assert.True(View.Grp_ScanDetails.Visible)
+                   Assert.True(View.Pic_AlogViewPort.Visible)
+                   Assert.Equal({"12.48", "30", "42", "5.0Mhz", "Positive", "--"},
+                                {View.Txt_Thickness.Text, View.Txt_Sc_Range.Text, View.Txt_Sc_Gain.Text, View.Txt_Sc_Frequency.Text, View.Txt_ScG1_Mode.Text, View.Txt_Sc_Notes1.Text})
+                   Assert.True(Draws(View.Pic_AlogViewPort, Function(c) c.G > 200 AndAlso c.R > 100 AndAlso c.R < 200 AndAlso c.B < 200))
 
-                       ClickCell(1, 1)
-                       Assert.True(View.Pic_BScanViewPort.Visible)
-                       Assert.False(View.Pic_AlogViewPort.Visible)
-                       Assert.Equal({"4.8", "50", "INSPECTOR A"}, {View.Txt_Thickness.Text, View.Txt_Sc_Range.Text, View.Txt_Sc_Notes1.Text})
-                       Assert.True(Draws(View.Pic_BScanViewPort, Function(c) c.R > 200 AndAlso c.G < 50))
+                   ClickCell(1, 1)
+                   Assert.True(View.Pic_BScanViewPort.Visible)
+                   Assert.False(View.Pic_AlogViewPort.Visible)
+                   Assert.Equal({"4.8", "50", "INSPECTOR A"}, {View.Txt_Thickness.Text, View.Txt_Sc_Range.Text, View.Txt_Sc_Notes1.Text})
+                   Assert.True(Draws(View.Pic_BScanViewPort, Function(c) c.R > 200 AndAlso c.G < 50))
 
-                       ClickCell(2, 0)
-                       Assert.True(View.Grp_Calibration.Visible)
-                       Assert.False(View.Grp_ScanDetails.Visible)
-                       Assert.Equal({"26.1", "5800", "0.25"}, {View.Txt_Cal_Thickness.Text, View.Txt_Cal_Velocity.Text, View.Txt_Cal_ProbeZ.Text})
+                   ClickCell(2, 0)
+                   Assert.True(View.Grp_Calibration.Visible)
+                   Assert.False(View.Grp_ScanDetails.Visible)
+                   Assert.Equal({"26.1", "5800", "0.25"}, {View.Txt_Cal_Thickness.Text, View.Txt_Cal_Velocity.Text, View.Txt_Cal_ProbeZ.Text})
 
-                       ClickCell(2, 1)
-                       Assert.Equal({"--", "--"}, {View.Txt_Cal_Thickness.Text, View.Txt_Cal_Velocity.Text})
+                   ClickCell(2, 1)
+                   Assert.Equal({"--", "--"}, {View.Txt_Cal_Thickness.Text, View.Txt_Cal_Velocity.Text})
 
-                       ClickCell(1, 0)
-                       Main.Btn_BLNView.RaiseClick()
-                       Main.Btn_DataView.RaiseClick()
-                       Assert.True(View.Grp_ScanDetails.Visible)
-                       Assert.False(View.Grp_FBLConver.Visible)
-                       Assert.Equal("12.48", View.Txt_Thickness.Text)
-                   End Sub)
-        Finally
-            CloseView()
-        End Try
+                   ClickCell(1, 0)
+                   Main.Btn_BLNView.RaiseClick()
+                   Main.Btn_DataView.RaiseClick()
+                   Assert.True(View.Grp_ScanDetails.Visible)
+                   Assert.False(View.Grp_FBLConver.Visible)
+                   Assert.Equal("12.48", View.Txt_Thickness.Text)
+               End Sub)
     End Sub
 
     ''' <summary>
@@ -308,37 +310,31 @@ Public Class DataViewTests
     ''' </summary>
     <Fact>
     Public Sub SavePlanFiles_ReopenToTheSameReadings()
-        Dim Folder = NewFolder()
-        Try
-            OpenView("dataview.sic", "BOILER A")
-            Ui.Run(Sub()
-                       Assert.True(Main.Btn_SaveFile_IPOnly.Visible)
-                       Ui.FileAnswers.Enqueue(Path.Combine(Folder, "both.sic"))
-                       Main.Btn_SaveFile_IPOnly.RaiseClick()
-                       Ui.FileAnswers.Enqueue(Path.Combine(Folder, "boiler.sip"))
-                       Main.Btn_SaveInspectionPlan2.RaiseClick()
-                       Assert.True(File.Exists(Path.Combine(Folder, "both.sic")) AndAlso File.Exists(Path.Combine(Folder, "boiler.sip")))
+        InView("BOILER A",
+               Sub(Folder)
+                   Assert.True(Main.Btn_SaveFile_IPOnly.Visible)
+                   Ui.FileAnswers.Enqueue(Path.Combine(Folder, "both.sic"))
+                   Main.Btn_SaveFile_IPOnly.RaiseClick()
+                   Ui.FileAnswers.Enqueue(Path.Combine(Folder, "boiler.sip"))
+                   Main.Btn_SaveInspectionPlan2.RaiseClick()
+                   Assert.True(File.Exists(Path.Combine(Folder, "both.sic")) AndAlso File.Exists(Path.Combine(Folder, "boiler.sip")))
 
-                       Redimention_InspectionPlans()
-                       Ui.FileAnswers.Enqueue(Path.Combine(Folder, "both.sic"))
-                       Main.Btn_OpenIP.RaiseClick()
-                       Ui.FileAnswers.Enqueue(Path.Combine(Folder, "boiler.sip"))
-                       Main.Btn_OpenIP.RaiseClick()
-                       Dim Tree = CType(View.Trv_Plans.Controls(0), TreeView)
-                       Assert.Equal({"BOILER A", "LINE B", "BOILER A"}, Tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+                   Redimention_InspectionPlans()
+                   Ui.FileAnswers.Enqueue(Path.Combine(Folder, "both.sic"))
+                   Main.Btn_OpenIP.RaiseClick()
+                   Ui.FileAnswers.Enqueue(Path.Combine(Folder, "boiler.sip"))
+                   Main.Btn_OpenIP.RaiseClick()
+                   Dim Tree = CType(View.Trv_Plans.Controls(0), TreeView)
+                   Assert.Equal({"BOILER A", "LINE B", "BOILER A"}, Tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
 
-                       DoubleClickPlan("LINE B")
-                       Assert.Equal({"6.31", "6.12", "5.98"}, GridText())
-                       DoubleClickPlan("BOILER A", 1)
-                       Assert.Equal({"12.52|12.48|26.1", "-------|4.8|"}, GridText())
-                       Assert.Equal({Color.LightCyan, Color.LightGreen}, {CellColour(1, 0), CellColour(1, 1)})
-                       ClickCell(1, 0)
-                       Assert.True(Draws(View.Pic_AlogViewPort, Function(c) c.G > 200 AndAlso c.R > 100 AndAlso c.R < 200 AndAlso c.B < 200))
-                   End Sub)
-        Finally
-            CloseView()
-            Directory.Delete(Folder, True)
-        End Try
+                   DoubleClickPlan("LINE B")
+                   Assert.Equal({"6.31", "6.12", "5.98"}, GridText())
+                   DoubleClickPlan("BOILER A", 1)
+                   Assert.Equal({"12.52|12.48|26.1", "-------|4.8|"}, GridText())
+                   Assert.Equal({Color.LightCyan, Color.LightGreen}, {CellColour(1, 0), CellColour(1, 1)})
+                   ClickCell(1, 0)
+                   Assert.True(Draws(View.Pic_AlogViewPort, Function(c) c.G > 200 AndAlso c.R > 100 AndAlso c.R < 200 AndAlso c.B < 200))
+               End Sub)
     End Sub
 
     ''' <summary>
@@ -348,39 +344,33 @@ Public Class DataViewTests
     ''' </summary>
     <Fact>
     Public Sub PlanWorkbook_BuildShowSaveAndMergeBack()
-        Dim Folder = NewFolder()
-        Dim Saved = Path.Combine(Folder, "boiler.xls")
-        Try
-            OpenView("dataview.sic", "BOILER A")
-            Ui.Run(Sub()
-                       Main.Btn_SaveIP.RaiseClick()
-                       Assert.True(View.Grp_Excel.Visible)
-                       Assert.Equal("BOILER A", CType(View.WBk_View_Mapping.ActiveWorksheet, SpreadsheetGear.ISheet).Name)
-                       Main.Btn_DataView.RaiseClick()
-                       Assert.False(View.Grp_Excel.Visible)
-                       Main.Btn_PlanView.RaiseClick()
-                       Assert.True(View.Grp_Excel.Visible)
+        InView("BOILER A",
+               Sub(Folder)
+                   Dim Saved = Path.Combine(Folder, "boiler.xls")
+                   Main.Btn_SaveIP.RaiseClick()
+                   Assert.True(View.Grp_Excel.Visible)
+                   Assert.Equal("BOILER A", CType(View.WBk_View_Mapping.ActiveWorksheet, SpreadsheetGear.ISheet).Name)
+                   Main.Btn_DataView.RaiseClick()
+                   Assert.False(View.Grp_Excel.Visible)
+                   Main.Btn_PlanView.RaiseClick()
+                   Assert.True(View.Grp_Excel.Visible)
 
-                       Ui.FileAnswers.Enqueue(Saved)
-                       Main.Btn_SaveExcelFile.RaiseClick()
-                       Dim Book = SpreadsheetGear.Factory.GetWorkbook(Saved, CultureInfo.InvariantCulture)
-                       Assert.Equal({"Inspection Plan Settings", "1", "20001", "BOILER A", "2", "3"},
-                                    {"A1", "C1", "E1", "B3", "D5", "F5"}.Select(Function(a) Cell(Book, "Settings", a)).ToArray())
-                       Assert.Equal({"N", "E", "S", "TOP", "BOTTOM", "12.52", "12.48", "26.1", "--------", "4.8"},
-                                    {"B1", "C1", "D1", "A2", "A3", "B2", "C2", "D2", "B3", "C3"}.Select(Function(a) Cell(Book, "BOILER A", a)).ToArray())
+                   Ui.FileAnswers.Enqueue(Saved)
+                   Main.Btn_SaveExcelFile.RaiseClick()
+                   Dim Book = SpreadsheetGear.Factory.GetWorkbook(Saved, CultureInfo.InvariantCulture)
+                   Assert.Equal({"Inspection Plan Settings", "1", "20001", "BOILER A", "2", "3"},
+                                {"A1", "C1", "E1", "B3", "D5", "F5"}.Select(Function(a) Cell(Book, "Settings", a)).ToArray())
+                   Assert.Equal({"N", "E", "S", "TOP", "BOTTOM", "12.52", "12.48", "26.1", "--------", "4.8"},
+                                {"B1", "C1", "D1", "A2", "A3", "B2", "C2", "D2", "B3", "C3"}.Select(Function(a) Cell(Book, "BOILER A", a)).ToArray())
 
-                       DoubleClickPlan("BOILER A")
-                       Ui.FileAnswers.Enqueue(Saved)
-                       Main.Btn_ExportData.RaiseClick()
-                       Assert.Empty(Ui.Messages)
-                       Assert.True(View.Grp_Excel.Visible)
-                       Dim Merged = View.WBk_View_Mapping.ActiveWorkbook
-                       Assert.Equal({"12.52", "100000", "4.8", "26.1"}, {"B2", "B3", "C3", "D2"}.Select(Function(a) Cell(Merged, "BOILER A", a)).ToArray())
-                   End Sub)
-        Finally
-            CloseView()
-            Directory.Delete(Folder, True)
-        End Try
+                   DoubleClickPlan("BOILER A")
+                   Ui.FileAnswers.Enqueue(Saved)
+                   Main.Btn_ExportData.RaiseClick()
+                   Assert.Empty(Ui.Messages)
+                   Assert.True(View.Grp_Excel.Visible)
+                   Dim Merged = View.WBk_View_Mapping.ActiveWorkbook
+                   Assert.Equal({"12.52", "100000", "4.8", "26.1"}, {"B2", "B3", "C3", "D2"}.Select(Function(a) Cell(Merged, "BOILER A", a)).ToArray())
+               End Sub)
     End Sub
 
     ''' <summary>
@@ -389,26 +379,20 @@ Public Class DataViewTests
     ''' </summary>
     <Fact>
     Public Sub MergeIntoWorkbook_SettingsSheetChecks()
-        Dim Folder = NewFolder()
-        Try
-            OpenView("dataview.sic", "BOILER A")
-            Ui.Run(Sub()
-                       Dim Merge = Function(Header As String, Version As String, Group As String, Rows As String) As List(Of String)
-                                       Dim Made = Path.Combine(NewFolder(Folder), "Settings.csv")
-                                       File.WriteAllText(Made, Header & ",Version," & Version & ",," & Group & vbCrLf & vbCrLf & vbCrLf & vbCrLf & ",,," & Rows & ",,3" & vbCrLf)
-                                       Ui.Messages.Clear()
-                                       Ui.FileAnswers.Enqueue(Made)
-                                       Main.Btn_ExportData.RaiseClick()
-                                       Return Ui.Messages.ToList()
-                                   End Function
-                       Assert.Equal({Texts.RS_WorkSheetWarning, Texts.RS_FileID_Error}, Merge("Inspection Plan Settings", "2", "20002", "2"))
-                       Assert.Equal({Texts.RS_FileID_Error}, Merge("Plan Settings", "2", "20002", "2"))
-                       Assert.Equal({Texts.RS_RowCol_Error_Message}, Merge("Inspection Plan Settings", "1", "20001", "5"))
-                   End Sub)
-        Finally
-            CloseView()
-            Directory.Delete(Folder, True)
-        End Try
+        InView("BOILER A",
+               Sub(Folder)
+                   Dim Merge = Function(Header As String, Version As String, Group As String, Rows As String) As List(Of String)
+                                   Dim Made = Path.Combine(NewFolder(Folder), "Settings.csv")
+                                   File.WriteAllText(Made, Header & ",Version," & Version & ",," & Group & vbCrLf & vbCrLf & vbCrLf & vbCrLf & ",,," & Rows & ",,3" & vbCrLf)
+                                   Ui.Messages.Clear()
+                                   Ui.FileAnswers.Enqueue(Made)
+                                   Main.Btn_ExportData.RaiseClick()
+                                   Return Ui.Messages.ToList()
+                               End Function
+                   Assert.Equal({Texts.RS_WorkSheetWarning, Texts.RS_FileID_Error}, Merge("Inspection Plan Settings", "2", "20002", "2"))
+                   Assert.Equal({Texts.RS_FileID_Error}, Merge("Plan Settings", "2", "20002", "2"))
+                   Assert.Equal({Texts.RS_RowCol_Error_Message}, Merge("Inspection Plan Settings", "1", "20001", "5"))
+               End Sub)
     End Sub
 
     ''' <summary>
@@ -419,41 +403,35 @@ Public Class DataViewTests
     ''' </summary>
     <Fact>
     Public Sub BlockLocations_ExportToExcelAndCommaText()
-        Dim Folder = NewFolder()
-        Try
-            OpenView("dataview.sic", "BOILER A")
-            Ui.Run(Sub()
-                       Dim Table = AllControls(Main).OfType(Of Button).First(Function(b) b.Text = Main.Btn_BLNView.Text)
-                       Dim Bars = Table.Parent
-                       Do Until TypeOf Bars Is DevComponents.DotNetBar.RibbonPanel
-                           Bars = Bars.Parent
-                       Loop
-                       CType(Bars, ScrollableControl).AutoScrollPosition = New Point(Bars.Width, 0)
-                       Assert.True(Main.ClientRectangle.Contains(Main.PointToClient(Table.PointToScreen(New Point(Table.Width \ 2, Table.Height \ 2)))))
-                       Table.PerformClick()
-                       Assert.True(View.Grp_FBLConver.Visible)
-                       Ui.FileAnswers.Enqueue(Path.Combine(Folder, "boiler.xls"))
-                       View.Btn_ExportBlockLocation.PerformClick()
-                       Dim Book = SpreadsheetGear.Factory.GetWorkbook(Path.Combine(Folder, "boiler.xls"), CultureInfo.InvariantCulture)
-                       Dim Row = Function(r As Integer) String.Join(",", "ABCDEF".Select(Function(c) Book.Worksheets("Sheet1").Cells(c & r).Text))
-                       Assert.Equal({"1,1,1,0.25,5920,12.52", "1,1,2,0.25,5920,100000", "1,2,1,0.25,5920,12.48", "1,2,2,0.25,5920,4.8", "1,3,1,0.25,5800,26.1", "1,3,2,N/A,N/A,N/A", ",,,,,"},
-                                    Enumerable.Range(1, 7).Select(Row).ToArray())
+        InView("BOILER A",
+               Sub(Folder)
+                   Dim Table = AllControls(Main).OfType(Of Button).First(Function(b) b.Text = Main.Btn_BLNView.Text)
+                   Dim Bars = Table.Parent
+                   Do Until TypeOf Bars Is DevComponents.DotNetBar.RibbonPanel
+                       Bars = Bars.Parent
+                   Loop
+                   CType(Bars, ScrollableControl).AutoScrollPosition = New Point(Bars.Width, 0)
+                   Assert.True(Main.ClientRectangle.Contains(Main.PointToClient(Table.PointToScreen(New Point(Table.Width \ 2, Table.Height \ 2)))))
+                   Table.PerformClick()
+                   Assert.True(View.Grp_FBLConver.Visible)
+                   Ui.FileAnswers.Enqueue(Path.Combine(Folder, "boiler.xls"))
+                   View.Btn_ExportBlockLocation.PerformClick()
+                   Dim Book = SpreadsheetGear.Factory.GetWorkbook(Path.Combine(Folder, "boiler.xls"), CultureInfo.InvariantCulture)
+                   Dim Row = Function(r As Integer) String.Join(",", "ABCDEF".Select(Function(c) Book.Worksheets("Sheet1").Cells(c & r).Text))
+                   Assert.Equal({"1,1,1,0.25,5920,12.52", "1,1,2,0.25,5920,100000", "1,2,1,0.25,5920,12.48", "1,2,2,0.25,5920,4.8", "1,3,1,0.25,5800,26.1", "1,3,2,N/A,N/A,N/A", ",,,,,"},
+                                Enumerable.Range(1, 7).Select(Row).ToArray())
 
-                       Dim Tree = CType(View.Trv_Plans.Controls(0), TreeView)
-                       Raise(Tree, "OnMouseDown", Press(MouseButtons.Right, New Point(Tree.Nodes(0).Bounds.Left + 2, Tree.Nodes(0).Bounds.Top + 2)))
-                       Assert.True(View.Ctx_MakeBNL.Visible)
-                       View.ExportAllPlansToBNLFormatToolStripMenuItem.PerformClick()
-                       View.Ctx_MakeBNL.Close()
-                       Ui.FileAnswers.Enqueue(Path.Combine(Folder, "all.csv"))
-                       View.Btn_ExportBlockLocation.PerformClick()
-                       Dim Lines = File.ReadAllLines(Path.Combine(Folder, "all.csv"))
-                       Assert.Equal({"1,1,1,0.25,5920,12.52", "1,3,2,N/A,N/A,N/A", "2,1,1,,,6.31", "2,1,3,,,5.98", ",,,,,"}, {Lines(0), Lines(5), Lines(6), Lines(8), Lines(9)})
-                       Assert.Equal(10, Lines.Length)
-                   End Sub)
-        Finally
-            CloseView()
-            Directory.Delete(Folder, True)
-        End Try
+                   Dim Tree = CType(View.Trv_Plans.Controls(0), TreeView)
+                   Raise(Tree, "OnMouseDown", Press(MouseButtons.Right, New Point(Tree.Nodes(0).Bounds.Left + 2, Tree.Nodes(0).Bounds.Top + 2)))
+                   Assert.True(View.Ctx_MakeBNL.Visible)
+                   View.ExportAllPlansToBNLFormatToolStripMenuItem.PerformClick()
+                   View.Ctx_MakeBNL.Close()
+                   Ui.FileAnswers.Enqueue(Path.Combine(Folder, "all.csv"))
+                   View.Btn_ExportBlockLocation.PerformClick()
+                   Dim Lines = File.ReadAllLines(Path.Combine(Folder, "all.csv"))
+                   Assert.Equal({"1,1,1,0.25,5920,12.52", "1,3,2,N/A,N/A,N/A", "2,1,1,,,6.31", "2,1,3,,,5.98", ",,,,,"}, {Lines(0), Lines(5), Lines(6), Lines(8), Lines(9)})
+                   Assert.Equal(10, Lines.Length)
+               End Sub)
     End Sub
 
     ''' <summary>
@@ -480,8 +458,8 @@ Public Class DataViewTests
                         End Using
                     End Sub
         Try
-            OpenView("dataview.sic", "BOILER A")
-            Ui.Run(Sub()
+            InView("BOILER A",
+                   Sub(Folder)
                        Main.Btn_RangeView.RaiseClick()
                        View.Btn_AutoMinMax.PerformClick()
                        Blank()
@@ -507,7 +485,6 @@ Public Class DataViewTests
                    End Sub)
         Finally
             File.Delete(Exported)
-            CloseView()
         End Try
     End Sub
 End Class

@@ -31,17 +31,23 @@ Public Class TransferTests
     ''' <summary>
     ''' Connects the plan-capable stand-in and opens the transfer screen as the user does: the home
     ''' page's transfer button shows the plans; a click on the Transfer tab then shows the stores.
+    ''' Job runs there, then CloseTransfer.
     ''' </summary>
-    Private Shared Sub OpenTransfer(ByVal Stores As Boolean)
+    Private Shared Sub InTransfer(ByVal Stores As Boolean, ByVal Job As Action)
         Ui.Run(Sub()
                    Main.Show()
                    Ui.Messages.Clear()
                End Sub)
         Instrument.Connect("plan")
-        Ui.Run(Sub()
-                   MyProject.Forms.Frm_PrireTroHomePage.Btn_InspectTransfer.PerformClick()
-                   If Stores Then Main.Rtab_Transfer.RaiseClick()
-               End Sub)
+        Try
+            Ui.Run(Sub()
+                       MyProject.Forms.Frm_PrireTroHomePage.Btn_InspectTransfer.PerformClick()
+                       If Stores Then Main.Rtab_Transfer.RaiseClick()
+                       Job()
+                   End Sub)
+        Finally
+            CloseTransfer()
+        End Try
     End Sub
 
     ''' <summary>Home page again, PC plans and stores cleared, answers reset, the instrument disconnected.</summary>
@@ -118,9 +124,8 @@ Public Class TransferTests
     ''' </summary>
     <Fact>
     Public Sub PlanDownload_SelectedThenAll_ListsEachPlanOnceByNameAndID()
-        OpenTransfer(False)
-        Try
-            Ui.Run(Sub()
+        InTransfer(False,
+                   Sub()
                        Dim Seen As New List(Of String)
                        Dim Watch As EventHandler = Sub(s, e) Seen.Add(Transfer.Pnl_Progress.Visible & " " & Transfer.Pbar_Download.Value)
                        AddHandler Transfer.Lbl_ProgressMessage.TextChanged, Watch
@@ -137,11 +142,8 @@ Public Class TransferTests
                        Assert.False(Transfer.Pnl_Progress.Visible)
                        Assert.Contains(Seen, Function(s) s.StartsWith("True") AndAlso Not s.EndsWith(" 0"))
                        AssertMessages()
+                       Assert.Matches("AIZ6,2 .*AIZ7 .*AIZ9 .*AIZ8 .*AIZ10 .*AIZ14 .*AIZ15 ", Instrument.Log().Replace(vbLf, " "))
                    End Sub)
-            Assert.Matches("AIZ6,2 .*AIZ7 .*AIZ9 .*AIZ8 .*AIZ10 .*AIZ14 .*AIZ15 ", Instrument.Log().Replace(vbLf, " "))
-        Finally
-            CloseTransfer()
-        End Try
     End Sub
 
     ''' <summary>
@@ -150,10 +152,9 @@ Public Class TransferTests
     ''' </summary>
     <Fact>
     Public Sub StoresDownload_SelectedPanelThenAllAlogs_FillPCLists()
-        OpenTransfer(True)
-        Try
-            Dim Mark = 0
-            Ui.Run(Sub()
+        InTransfer(True,
+                   Sub()
+                       Dim Mark = 0
                        Assert.Equal({"WELD A", "PIPE 2", "Empty", "PLATE"}, DFDList(4))
                        Transfer.LstView_DFDMem.Items(1).Selected = True
                        Mark = Instrument.Log().Length
@@ -164,14 +165,11 @@ Public Class TransferTests
                        Transfer.Btn_DFD_PC_All.PerformClick()
                        Assert.Equal({"WELD1", "WELD2", "FLANGE", "Empty"}, PCList(4))
                        AssertMessages()
+                       Dim Sent = Regex.Matches(LogSince(Mark), "^\S+  (\S+)", RegexOptions.Multiline).Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList()
+                       Assert.Equal({"WPS100", "WSM0", "ADP", "WPS2", "WSM1", "ADP", "AMD"}, Sent.SkipWhile(Function(c) c <> "WPS100").Take(7))
+                       Assert.Equal({"WAS5", "WAM1", "ADA", "AMD"}, Sent.SkipWhile(Function(c) c <> "WAS5").Take(4))
+                       Assert.Equal({"WPS100", "WSM1", "ADP", "WPS100", "WSM2", "ADP", "WPS1"}, Sent.Skip(Sent.Count - 7))
                    End Sub)
-            Dim Sent = Regex.Matches(LogSince(Mark), "^\S+  (\S+)", RegexOptions.Multiline).Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList()
-            Assert.Equal({"WPS100", "WSM0", "ADP", "WPS2", "WSM1", "ADP", "AMD"}, Sent.SkipWhile(Function(c) c <> "WPS100").Take(7))
-            Assert.Equal({"WAS5", "WAM1", "ADA", "AMD"}, Sent.SkipWhile(Function(c) c <> "WAS5").Take(4))
-            Assert.Equal({"WPS100", "WSM1", "ADP", "WPS100", "WSM2", "ADP", "WPS1"}, Sent.Skip(Sent.Count - 7))
-        Finally
-            CloseTransfer()
-        End Try
     End Sub
 
     ''' <summary>
@@ -181,9 +179,8 @@ Public Class TransferTests
     ''' </summary>
     <Fact>
     Public Sub StoresUpload_AllAlogsAndDraggedPanel_ShowInInstrumentLists()
-        OpenTransfer(True)
-        Try
-            Ui.Run(Sub()
+        InTransfer(True,
+                   Sub()
                        Transfer.Btn_Alogs.PerformClick()
                        Ui.FileAnswers.Enqueue(Path.Combine(Data, "pcdata.dfd"))
                        Main.Btn_OpenIPCollection.RaiseClick()
@@ -206,9 +203,6 @@ Public Class TransferTests
                        Assert.Equal({"UPLOAD1", "WELD2", "Empty"}, DFDList(3))
                        AssertMessages("Only Valid Alogs for DFD Model Will be Transferred")
                    End Sub)
-        Finally
-            CloseTransfer()
-        End Try
     End Sub
 
     ''' <summary>
@@ -216,9 +210,8 @@ Public Class TransferTests
     ''' </summary>
     <Fact>
     Public Sub QuickDownload_BringsAllPanelsAndAlogs()
-        OpenTransfer(True)
-        Try
-            Ui.Run(Sub()
+        InTransfer(True,
+                   Sub()
                        Assert.True(Main.Rbar_QuickDownload.Visible)
                        Main.Btn_QuickDownload.RaiseClick()
                        Assert.Equal({"WELD A", "PIPE 2", "PLATE", "Empty"}, PCList(4))
@@ -226,17 +219,13 @@ Public Class TransferTests
                        Assert.Equal({"WELD1", "WELD2", "FLANGE", "Empty"}, PCList(4))
                        AssertMessages()
                    End Sub)
-        Finally
-            CloseTransfer()
-        End Try
     End Sub
 
     ''' <summary>Cancel during a quick download stops it: the stores after it stay on the instrument.</summary>
     <Fact>
     Public Sub QuickDownload_Cancel_StopsAtTheNextStore()
-        OpenTransfer(True)
-        Try
-            Ui.Run(Sub()
+        InTransfer(True,
+                   Sub()
                        Dim Cancel As EventHandler = Sub(s, e)
                                                         If Transfer.Lbl_ProgressMessage.Text = "Downloading PANEL : 3" Then Transfer.Btn_DownloadCancel.PerformClick()
                                                     End Sub
@@ -250,11 +239,8 @@ Public Class TransferTests
                        Transfer.Btn_Alogs.PerformClick()
                        Assert.Equal({"Empty"}, PCList(1))
                        AssertMessages()
+                       Assert.DoesNotContain("WAS1", Instrument.Log())
                    End Sub)
-            Assert.DoesNotContain("WAS1", Instrument.Log())
-        Finally
-            CloseTransfer()
-        End Try
     End Sub
 
     ''' <summary>
@@ -263,30 +249,24 @@ Public Class TransferTests
     ''' </summary>
     <Fact>
     Public Sub DeleteOnInstrument_AllAlogsPanelsAndPlans_EmptiesItsLists()
-        OpenTransfer(True)
-        Try
-            Ui.Run(Sub()
+        InTransfer(True,
+                   Sub()
                        Main.Btn_DeleteAllAlogs.RaiseClick()
                        Main.Btn_DeleteAllPanels.RaiseClick()
                        Assert.Equal({"Empty", "Empty", "Empty", "Empty"}, DFDList(4))
                        Transfer.Btn_Alogs.PerformClick()
                        Assert.Equal({"Empty", "Empty", "Empty", "Empty", "Empty"}, DFDList(5))
-                   End Sub)
-            Dim Log = Instrument.Log()
-            Assert.Contains("AWZ  ->  AWZ<CR>", Log)
-            Assert.Contains("ANZ  ->  ANZ<CR>", Log)
-            Ui.Run(Sub()
+                       Dim Log = Instrument.Log()
+                       Assert.Contains("AWZ  ->  AWZ<CR>", Log)
+                       Assert.Contains("ANZ  ->  ANZ<CR>", Log)
                        Main.Btn_Home.RaiseClick()
                        MyProject.Forms.Frm_PrireTroHomePage.Btn_InspectTransfer.PerformClick()
                        Assert.True(Transfer.GetValidDFDInspectPState(1))
                        Main.Btn_DeleteInspection.RaiseClick()
                        Assert.False(Transfer.GetValidDFDInspectPState(1))
                        AssertMessages("Delete the Alogs stored in the DFD?", "Delete the panels stored in the DFD?", "Delete all inspection plans stored in the DFD?", "Delete all inspection plans stored in the DFD?")
+                       Assert.EndsWith("AIZ11  ->  -1<CR>", Instrument.Log().TrimEnd())
                    End Sub)
-            Assert.EndsWith("AIZ11  ->  -1<CR>", Instrument.Log().TrimEnd())
-        Finally
-            CloseTransfer()
-        End Try
     End Sub
 
     ''' <summary>
@@ -295,9 +275,8 @@ Public Class TransferTests
     ''' </summary>
     <Fact>
     Public Sub ClearOnPC_PanelsAlogsBScans_EachEmptiesOnlyItsKind()
-        OpenTransfer(True)
-        Try
-            Ui.Run(Sub()
+        InTransfer(True,
+                   Sub()
                        Ui.FileAnswers.Enqueue(Path.Combine(Data, "pcdata.dfd"))
                        Main.Btn_OpenIPCollection.RaiseClick()
                        Transfer.LstView_DFDMem.Items(0).Selected = True
@@ -315,17 +294,13 @@ Public Class TransferTests
                        Assert.False(PCDataFile(0).DFDBScan(1).IsValid)
                        AssertMessages("Delete the panels held on the PC?", "Delete the Alogs held on the PC?", "Delete the B-Scans held on the PC?")
                    End Sub)
-        Finally
-            CloseTransfer()
-        End Try
     End Sub
 
     ''' <summary>The ribbon's clear-plans button empties the PC plan list on Yes and keeps it on No.</summary>
     <Fact>
     Public Sub ClearLoadedPlans_OnYesOnly_EmptiesPCPlanList()
-        OpenTransfer(False)
-        Try
-            Ui.Run(Sub()
+        InTransfer(False,
+                   Sub()
                        Transfer.Btn_DFD_PC_All.PerformClick()
                        Ui.MessageAnswer = DialogResult.No
                        Main.Btn_Clear_Plans.RaiseClick()
@@ -336,25 +311,26 @@ Public Class TransferTests
                        Assert.Equal(1, GetNextFreeIPSlot())
                        AssertMessages("Clear the loaded inspection plans?", "Clear the loaded inspection plans?")
                    End Sub)
-        Finally
-            CloseTransfer()
-        End Try
     End Sub
 
     ''' <summary>
-    ''' Plan mode: the downloaded plans saved as a collection (.sic) open again as the same plans
-    ''' (settings, readings, waveforms, calibrations, labels, sequence text) after them.
+    ''' The PC's files: in plan mode the downloaded plans saved as a collection (.sic) open again
+    ''' as the same plans (settings, readings, waveforms, calibrations, labels, sequence text)
+    ''' after them; in stores mode the downloaded A-log saved (.dfd) and opened again after
+    ''' clearing the PC gives the same A-log list and settings.
     ''' </summary>
     <Fact>
-    Public Sub PlanCollection_SaveThenOpen_GivesSamePlans()
-        Dim File = Path.Combine(Path.GetTempPath(), "transfer_plans.sic")
-        OpenTransfer(False)
-        Try
-            Ui.Run(Sub()
+    Public Sub PCFiles_SaveThenOpen_GiveSamePlansAndAlog()
+        Dim Plans = Path.Combine(Path.GetTempPath(), "transfer_plans.sic")
+        Dim Alogs = Path.Combine(Path.GetTempPath(), "transfer_alog.dfd")
+        File.Delete(Plans)
+        File.Delete(Alogs)
+        InTransfer(False,
+                   Sub()
                        Transfer.Btn_DFD_PC_All.PerformClick()
-                       Ui.FileAnswers.Enqueue(File)
+                       Ui.FileAnswers.Enqueue(Plans)
                        Main.Btn_SaveIPCollection.RaiseClick()
-                       Ui.FileAnswers.Enqueue(File)
+                       Ui.FileAnswers.Enqueue(Plans)
                        Main.Btn_OpenIPCollection.RaiseClick()
                        Assert.Equal({"TANK 1", "PIPE 7", "VESSEL 3", "TANK 1", "PIPE 7", "VESSEL 3", "Empty"}, PCList(7))
                        For Plan = 1 To 3
@@ -362,30 +338,16 @@ Public Class TransferTests
                        Next
                        AssertMessages()
                    End Sub)
-        Finally
-            CloseTransfer()
-            System.IO.File.Delete(File)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Stores mode: the downloaded A-log saved (.dfd) and opened again after clearing the PC gives
-    ''' the same A-log list and settings.
-    ''' </summary>
-    <Fact>
-    Public Sub StoresFile_SaveThenOpen_GivesSameAlog()
-        Dim File = Path.Combine(Path.GetTempPath(), "transfer_alog.dfd")
-        OpenTransfer(True)
-        Try
-            Ui.Run(Sub()
+        InTransfer(True,
+                   Sub()
                        Transfer.Btn_Alogs.PerformClick()
                        Transfer.Btn_DFD_PC_All.PerformClick()
                        Dim Before = PCDataFile(0).Alogs(1)
-                       Ui.FileAnswers.Enqueue(File)
+                       Ui.FileAnswers.Enqueue(Alogs)
                        Main.ButtonItem5.RaiseClick()
                        Main.Btn_ClearPC_Alogs.RaiseClick()
                        Assert.Equal({"Empty"}, PCList(1))
-                       Ui.FileAnswers.Enqueue(File)
+                       Ui.FileAnswers.Enqueue(Alogs)
                        Main.Btn_OpenIPCollection.RaiseClick()
                        Assert.Equal({"WELD1", "Empty"}, PCList(2))
                        Dim After = PCDataFile(0).Alogs(1)
@@ -394,10 +356,6 @@ Public Class TransferTests
                        Assert.Equal(Before.ALog.maxVals.Take(255).Select(Function(v) Val(v.Value)), After.ALog.maxVals.Take(255).Select(Function(v) Val(v.Value)))
                        AssertMessages("Delete the Alogs held on the PC?")
                    End Sub)
-        Finally
-            CloseTransfer()
-            System.IO.File.Delete(File)
-        End Try
     End Sub
 
     ''' <summary>
@@ -406,9 +364,8 @@ Public Class TransferTests
     ''' </summary>
     <Fact>
     Public Sub ListStyleMenu_SetsTheClickedListsView()
-        OpenTransfer(True)
-        Try
-            Ui.Run(Sub()
+        InTransfer(True,
+                   Sub()
                        Dim RightClick = New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)
                        Raise(Transfer.LstView_PCMem, "OnMouseDown", RightClick)
                        Assert.True(Transfer.Ctn_Details.Visible)
@@ -429,9 +386,6 @@ Public Class TransferTests
                        Assert.Equal(View.Details, Transfer.LstView_PCMem.View)
                        AssertMessages()
                    End Sub)
-        Finally
-            CloseTransfer()
-        End Try
     End Sub
 
 #End Region

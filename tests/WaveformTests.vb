@@ -19,9 +19,7 @@ Public Class WaveformTests
     ''' </summary>
     <Fact>
     Public Sub OpenFile_DrawsRecordAndFillsCalibrationTabs()
-        Ui.Run(Sub()
-                   Try
-                       Dim Wave = ShowWaveform()
+        OnWaveform(Sub(Wave)
                        OpenFile(Data("alog_dac.dfd"))
                        Assert.Empty(Ui.Messages)
                        Assert.Equal("100", Wave.Lbl_Range.Text)
@@ -45,10 +43,7 @@ Public Class WaveformTests
                        Assert.True(Near(P, 224, 150, Color.SpringGreen), "echo at sample 85")
                        Assert.True(Near(P, 260, 247, Color.White), "gate A at level 40 from 35")
                        Assert.True(Near(P, 368, 261, Color.White), "DAC curve at sample 160")
-                   Finally
-                       GoHome()
-                   End Try
-               End Sub)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -216,17 +211,12 @@ Public Class WaveformTests
     ''' </summary>
     <Fact>
     Public Sub OpenFile_NotDfdOrDfl_SaysUnknownFormat()
-        Ui.Run(Sub()
-                   Try
-                       ShowWaveform()
+        OnWaveform(Sub(Wave)
                        OpenFile(Data("alog_dac.dfd"))
                        OpenFile(Reflection.Assembly.GetExecutingAssembly().Location)
                        Assert.Equal(ZALNOTIX.My.Resources.RS_Unknown_File_Format, Ui.Messages.Single)
                        Assert.Equal("WELD1", DataStructures.PCDataFile(0).Alogs(1).Notes.Label.Value)
-                   Finally
-                       GoHome()
-                   End Try
-               End Sub)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -236,9 +226,7 @@ Public Class WaveformTests
     ''' </summary>
     <Fact>
     Public Sub OpenFile_TcgAndAvgRecords_DrawTheirCurvesAndShowTheirTabs()
-        Ui.Run(Sub()
-                   Try
-                       Dim Wave = ShowWaveform()
+        OnWaveform(Sub(Wave)
                        OpenFile(Data("panel_tcg.dfd"))
                        Assert.True(Wave.TAB_TCG.Visible And Wave.TAB_AGC.Visible)
                        Assert.False(Wave.TAB_DAC.Visible Or Wave.TAB_GATES.Visible Or Wave.TAB_AVG.Visible)
@@ -255,10 +243,7 @@ Public Class WaveformTests
                        Assert.Equal(Color.Black.ToArgb, P.GetPixel(2, 2).ToArgb)
                        Assert.True(Near(P, 388, 319, Color.Yellow), "AVG curve at sample 170")
                        Assert.Empty(Ui.Messages)
-                   Finally
-                       GoHome()
-                   End Try
-               End Sub)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -267,9 +252,7 @@ Public Class WaveformTests
     ''' </summary>
     <Fact>
     Public Sub CalibrationTabs_EachReachedByClicksOnTheStrip()
-        Ui.Run(Sub()
-                   Try
-                       Dim Wave = ShowWaveform()
+        OnWaveform(Sub(Wave)
                        OpenFile(Data("alog_dac.dfd"))
                        Dim Tabs = Wave.Tab_CalibrationData
                        Dim Strip = Tabs.Controls.Cast(Of Control).First(Function(c) Not TypeOf c Is DevComponents.DotNetBar.TabControlPanel)
@@ -285,10 +268,7 @@ Public Class WaveformTests
                            Press(Strip.Width - 4)
                        Next
                        Assert.Equal(Shown, Reached)
-                   Finally
-                       GoHome()
-                   End Try
-               End Sub)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -418,6 +398,17 @@ Public Class WaveformTests
         MyProject.Forms.Frm_PrireTroHomePage.Btn_APB_View.PerformClick()
         Return MyProject.Forms.Frm_PrireTroWaveform
     End Function
+
+    ''' <summary>On the UI thread, Job with the waveform screen shown (ShowWaveform); then GoHome.</summary>
+    Private Shared Sub OnWaveform(ByVal Job As Action(Of Frm_PrireTroWaveform))
+        Ui.Run(Sub()
+                   Try
+                       Job(ShowWaveform())
+                   Finally
+                       GoHome()
+                   End Try
+               End Sub)
+    End Sub
 
     ''' <summary>Open File on the Waveforms tab, the dialog answered with FileName.</summary>
     Private Shared Sub OpenFile(ByVal FileName As String)

@@ -211,7 +211,7 @@ Namespace Global.DevComponents.DotNetBar
         End Function
 
         ''' <summary>The headers shown: all of them, or with the navigation box those from the first scrolled to that fit before it.</summary>
-        Private Function Headers() As List(Of KeyValuePair(Of T, Rectangle))
+        Friend Function Headers() As List(Of KeyValuePair(Of T, Rectangle))
             Dim All As List(Of KeyValuePair(Of T, Rectangle)) = AllHeaders()
             If Not Navigating(All) Then Return All
             mFirst = Math.Min(mFirst, All.Count - 1)
