@@ -29,53 +29,41 @@ Public Class DataViewTests
     End Property
 
     ''' <summary>
-    ''' Connects the plan-capable stand-in, opens the data view from the home page and, when a file
-    ''' is named, opens it with the ribbon's Open button and double-clicks the plan named Plan.
+    ''' Connects the plan-capable stand-in, opens the data view from the home page and, unless Plan
+    ''' is Nothing, opens dataview.sic with the ribbon's Open button and double-clicks the plan
+    ''' named Plan; then runs Job with a new empty folder for the files it writes. Afterwards the
+    ''' home page again, every plan cleared, the folder removed, the instrument disconnected.
     ''' </summary>
-    Private Shared Sub OpenView(Optional ByVal File As String = Nothing, Optional ByVal Plan As String = Nothing)
+    Private Shared Sub InView(ByVal Plan As String, ByVal Job As Action(Of String))
         ' The file dialogs fall back to the desktop when the folder they last showed is gone; a
         ' missing desktop stops them with a message box.
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
-        Ui.Run(Sub() Main.Show())
-        Instrument.Connect("plan")
-        Ui.Run(Sub()
-                   Ui.Messages.Clear()
-                   MyProject.Forms.Frm_PrireTroHomePage.Btn_Off_Thickness.PerformClick()
-                   If File IsNot Nothing Then
-                       Ui.FileAnswers.Enqueue(Path.Combine(Data, File))
-                       Main.Btn_OpenIP.RaiseClick()
-                   End If
-                   If Plan IsNot Nothing Then DoubleClickPlan(Plan)
-               End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' OpenView with dataview.sic and Plan (with nothing when Plan is Nothing), then Job on the UI
-    ''' thread with a new empty folder for the files it writes; then CloseView, the folder removed.
-    ''' </summary>
-    Private Shared Sub InView(ByVal Plan As String, ByVal Job As Action(Of String))
         Dim Folder = NewFolder()
         Try
-            If Plan Is Nothing Then OpenView() Else OpenView("dataview.sic", Plan)
-            Ui.Run(Sub() Job(Folder))
-        Finally
-            CloseView()
-            Directory.Delete(Folder, True)
-        End Try
-    End Sub
-
-    ''' <summary>Home page again, every plan cleared, the instrument disconnected.</summary>
-    Private Shared Sub CloseView()
-        Try
+            Instrument.Connect("plan")
             Ui.Run(Sub()
-                       Main.Btn_ScanView.RaiseClick()
-                       Main.Btn_InspectViewHome.RaiseClick()
-                       Redimention_InspectionPlans()
-                       Ui.FileAnswers.Clear()
                        Ui.Messages.Clear()
+                       MyProject.Forms.Frm_PrireTroHomePage.Btn_Off_Thickness.PerformClick()
+                       If Plan IsNot Nothing Then
+                           Ui.FileAnswers.Enqueue(Path.Combine(Data, "dataview.sic"))
+                           Main.Btn_OpenIP.RaiseClick()
+                           DoubleClickPlan(Plan)
+                       End If
+                       Job(Folder)
                    End Sub)
         Finally
-            Instrument.Disconnect()
+            Try
+                Ui.Run(Sub()
+                           Main.Btn_ScanView.RaiseClick()
+                           Main.Btn_InspectViewHome.RaiseClick()
+                           Redimention_InspectionPlans()
+                           Ui.FileAnswers.Clear()
+                           Ui.Messages.Clear()
+                       End Sub)
+            Finally
+                Instrument.Disconnect()
+                Directory.Delete(Folder, True)
+            End Try
         End Try
     End Sub
 

@@ -58,15 +58,17 @@ Public Module Instrument
     End Function
 
     ''' <summary>
-    ''' Starts the stand-in and connects as the user does: the home page's Connect button, then in
-    ''' the connection dialog the port list (filled on mouse down), the COM3 entry and Connect.
-    ''' Returns when the home page's handler has finished; throws if the program is not connected.
+    ''' Starts the stand-in and connects as the user does: in the main window the home page's
+    ''' Connect button, then in the connection dialog the port list (filled on mouse down), the COM3
+    ''' entry and Connect. Returns when the home page's handler has finished; throws if the
+    ''' program is not connected.
     ''' </summary>
     Public Sub Connect(ByVal Identity As String)
         Start(Identity)
         Ui.Run(Sub()
+                   MyProject.Forms.Frm_MainContainer.Show()
                    Ui.WhenShown(Of Dlg_ConnectionDialog)(Sub(d)
-                                                              OnMouseDown.Invoke(d.Cmb_CommPort, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                                                              Raise(d.Cmb_CommPort, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
                                                               d.Cmb_CommPort.SelectedItem = "COMM 3"
                                                               d.Btn_Connect.PerformClick()
                                                           End Sub)
@@ -88,7 +90,4 @@ Public Module Instrument
                End Sub)
         [Stop]()
     End Sub
-
-    ''' <summary>Control.OnMouseDown: what a press of the mouse on a control raises.</summary>
-    Private ReadOnly OnMouseDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
 End Module

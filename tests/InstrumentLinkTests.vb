@@ -72,7 +72,6 @@ Public Class InstrumentLinkTests
     <Fact>
     Public Sub Connect_UnsupportedModel_ShowsNotSupported()
         Try
-            Ui.Run(Sub() MyProject.Forms.Frm_MainContainer.Show())
             Instrument.Connect("unsupported")
             Ui.Run(Sub()
                        Dim Home = MyProject.Forms.Frm_PrireTroHomePage
@@ -94,7 +93,6 @@ Public Class InstrumentLinkTests
     <Fact>
     Public Sub Disconnect_SendsALMAndHomePageReturnsToUnconnected()
         Try
-            Ui.Run(Sub() MyProject.Forms.Frm_MainContainer.Show())
             Instrument.Connect("plan")
             Ui.Run(Sub()
                        Dim Home = MyProject.Forms.Frm_PrireTroHomePage
@@ -205,7 +203,6 @@ Public Class InstrumentLinkTests
     Public Sub DeviceRemoved_FalconName_ClearsConnectionAndShowsConnectDialog()
         Dim Shown As Boolean = False
         Try
-            Ui.Run(Sub() MyProject.Forms.Frm_MainContainer.Show())
             Instrument.Connect("numeric")
             Ui.Run(Sub()
                        Dim Main = MyProject.Forms.Frm_MainContainer
@@ -269,7 +266,6 @@ Public Class InstrumentLinkTests
         Dim Range = Sections("settings.txt")(0)("RG")
         Dim FirstReading = File.ReadAllLines(DataFile("thickness.txt")).SkipWhile(Function(l) l <> "[0]").ElementAt(1)
         Try
-            Ui.Run(Sub() MyProject.Forms.Frm_MainContainer.Show())
             Instrument.Connect("plan")
             Ui.Run(Sub()
                        Assert.Equal("ACK", write_com("ARM"))

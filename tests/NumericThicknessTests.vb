@@ -19,7 +19,6 @@ Public Class NumericThicknessTests
     ''' and disconnects.
     ''' </summary>
     Private Sub WithDownload(ByVal Identity As String, ByVal Location As Integer, ByVal Check As Action(Of Frm_NumericThickness))
-        Ui.Run(Sub() MyProject.Forms.Frm_MainContainer.Show())
         Try
             Instrument.Connect(Identity)
             Ui.Run(Sub()
@@ -96,21 +95,11 @@ Public Class NumericThicknessTests
                                        Screen.Btn_PrintGrid.PerformClick()
                                    End Sub)
         Using Image As New Drawing.Bitmap(Page)
-            ' The page's table fills its 627-pixel width between 100-pixel margins; column 2's
-            ' inside, along the page, turns dark at each ruled line and where a row holds text.
-            Dim Inside = Enumerable.Range(100 + 2 * (627 \ Columns) + 3, 627 \ Columns - 6)
-            Dim Dark = Function(Y As Integer) Inside.Count(Function(X) Image.GetPixel(X, Y).GetBrightness < 0.5)
-            Dim Rows As New List(Of Integer)
-            Dim Written = False
-            For Y = 100 To 1068
-                If Dark(Y) = Inside.Count Then
-                    Written = False
-                ElseIf Dark(Y) > 0 And Not Written Then
-                    Rows.Add(Y)
-                    Written = True
-                End If
-            Next
-            Assert.Equal(Readings(1).Length, Rows.Count)
+            ' Down column 2's inside (the page's 627-pixel table starts at its 100-pixel margin),
+            ' a row's text starts where ink follows a blank or a ruled line.
+            Dim Inside = Enumerable.Range(103 + 2 * (627 \ Columns), 627 \ Columns - 6)
+            Dim Ink = Function(Y As Integer) Inside.Count(Function(X) Image.GetPixel(X, Y).GetBrightness < 0.5)
+            Assert.Equal(Readings(1).Length, Enumerable.Range(100, 969).Count(Function(Y) Ink(Y) > 0 And Ink(Y) < Inside.Count And (Ink(Y - 1) = 0 Or Ink(Y - 1) = Inside.Count)))
         End Using
     End Sub
 

@@ -31,38 +31,31 @@ Public Class TransferTests
     ''' <summary>
     ''' Connects the plan-capable stand-in and opens the transfer screen as the user does: the home
     ''' page's transfer button shows the plans; a click on the Transfer tab then shows the stores.
-    ''' Job runs there, then CloseTransfer.
+    ''' Job runs there; afterwards the home page again, PC plans and stores cleared, answers reset,
+    ''' the instrument disconnected.
     ''' </summary>
     Private Shared Sub InTransfer(ByVal Stores As Boolean, ByVal Job As Action)
-        Ui.Run(Sub()
-                   Main.Show()
-                   Ui.Messages.Clear()
-               End Sub)
-        Instrument.Connect("plan")
         Try
+            Instrument.Connect("plan")
             Ui.Run(Sub()
+                       Ui.Messages.Clear()
                        MyProject.Forms.Frm_PrireTroHomePage.Btn_InspectTransfer.PerformClick()
                        If Stores Then Main.Rtab_Transfer.RaiseClick()
                        Job()
                    End Sub)
         Finally
-            CloseTransfer()
-        End Try
-    End Sub
-
-    ''' <summary>Home page again, PC plans and stores cleared, answers reset, the instrument disconnected.</summary>
-    Private Shared Sub CloseTransfer()
-        Try
-            Ui.Run(Sub()
-                       If Not MyProject.Forms.Frm_PrireTroHomePage.Visible Then Main.Btn_Home.RaiseClick()
-                       Redimention_InspectionPlans()
-                       ReInitialise_PCData()
-                       Ui.FileAnswers.Clear()
-                       Ui.Messages.Clear()
-                       Ui.MessageAnswer = DialogResult.OK
-                   End Sub)
-        Finally
-            Instrument.Disconnect()
+            Try
+                Ui.Run(Sub()
+                           If Not MyProject.Forms.Frm_PrireTroHomePage.Visible Then Main.Btn_Home.RaiseClick()
+                           Redimention_InspectionPlans()
+                           ReInitialise_PCData()
+                           Ui.FileAnswers.Clear()
+                           Ui.Messages.Clear()
+                           Ui.MessageAnswer = DialogResult.OK
+                       End Sub)
+            Finally
+                Instrument.Disconnect()
+            End Try
         End Try
     End Sub
 
@@ -321,7 +314,7 @@ Public Class TransferTests
     ''' </summary>
     <Fact>
     Public Sub PCFiles_SaveThenOpen_GiveSamePlansAndAlog()
-        Dim Plans = Path.Combine(Path.GetTempPath(), "transfer_plans.sic")
+        Dim Plans = Path.Combine(Path.GetTempPath(), "transfer_collection.sic")
         Dim Alogs = Path.Combine(Path.GetTempPath(), "transfer_alog.dfd")
         File.Delete(Plans)
         File.Delete(Alogs)

@@ -54,10 +54,10 @@ Public Class WaveformTests
     Public Sub SaveFile_ThenOpen_GivesSameRecordAndPicture()
         Dim First = Path.Combine(Path.GetTempPath(), "waveform_first.dfd")
         Dim Second = Path.Combine(Path.GetTempPath(), "waveform_second.dfd")
-        Ui.Run(Sub()
-                   Try
+        File.Delete(First)
+        File.Delete(Second)
+        OnWaveform(Sub(Wave)
                        Dim Main = MyProject.Forms.Frm_MainContainer
-                       Dim Wave = ShowWaveform()
                        OpenFile(Data("alog_dac.dfd"))
                        Dim Before = Picture(Wave.PictureBox1)
                        Ui.FileAnswers.Enqueue(First)
@@ -75,12 +75,7 @@ Public Class WaveformTests
                        Ui.FileAnswers.Enqueue(Second)
                        Main.Btn_FileSave.RaiseClick()
                        Assert.Equal(Saved, File.ReadAllLines(Second))
-                   Finally
-                       File.Delete(First)
-                       File.Delete(Second)
-                       GoHome()
-                   End Try
-               End Sub)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -89,9 +84,7 @@ Public Class WaveformTests
     ''' </summary>
     <Fact>
     Public Sub RightClickPicture_CopyToClipboard_PutsPictureOnClipboard()
-        Ui.Run(Sub()
-                   Dim Wave = ShowWaveform()
-                   Try
+        OnWaveform(Sub(Wave)
                        OpenFile(Data("alog_dac.dfd"))
                        Clipboard.SetText("before")
                        Assert.False(Clipboard.ContainsImage())
@@ -102,11 +95,8 @@ Public Class WaveformTests
                        ' Mono hands back no image from its own X clipboard: that an image is there is what
                        ' can be seen.
                        Assert.True(Clipboard.ContainsImage())
-                   Finally
                        Wave.Ctx_Clipboard.Close()
-                       GoHome()
-                   End Try
-               End Sub)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -116,10 +106,8 @@ Public Class WaveformTests
     ''' </summary>
     <Fact>
     Public Sub ViewModeCombo_ArrangesViewPorts()
-        Ui.Run(Sub()
-                   Dim Main = MyProject.Forms.Frm_MainContainer
-                   Dim Wave = ShowWaveform()
-                   Try
+        OnWaveform(Sub(Wave)
+                       Dim Main = MyProject.Forms.Frm_MainContainer
                        OpenFile(Data("alog_dac.dfd"))
                        ChooseView(Main.CmbItem_Quad)
                        Assert.True(Wave.Pic_ViewPort2.Visible And Wave.Pic_ViewPort3.Visible And Wave.Pic_ViewPort4.Visible)
@@ -145,11 +133,7 @@ Public Class WaveformTests
                        Assert.False(Wave.Pic_ViewPort2.Visible Or Wave.Pic_ViewPort3.Visible Or Wave.Pic_ViewPort4.Visible Or Wave.Pic_ViewPort5.Visible)
                        Assert.Equal(New Rectangle(225, 0, 602, 472), Wave.PictureBox1.Bounds)
                        Assert.False(Wave.Lbl_ActiveText.Visible)
-                   Finally
-                       Main.Cmb_ViewMode.SelectedIndex = -1
-                       GoHome()
-                   End Try
-               End Sub)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -160,7 +144,6 @@ Public Class WaveformTests
     <Fact>
     Public Sub Download_GrabsInstrumentSettingsAndWaveform()
         Dim Settings = InstrumentSettings()
-        Ui.Run(Sub() MyProject.Forms.Frm_MainContainer.Show())
         Try
             Instrument.Connect("plan")
             Ui.Run(Sub()
@@ -255,7 +238,7 @@ Public Class WaveformTests
         OnWaveform(Sub(Wave)
                        OpenFile(Data("alog_dac.dfd"))
                        Dim Tabs = Wave.Tab_CalibrationData
-                       Dim Strip = Tabs.Controls.Cast(Of Control).First(Function(c) Not TypeOf c Is DevComponents.DotNetBar.TabControlPanel)
+                       Dim Strip = Tabs.Controls(0)
                        Dim Shown = Tabs.Tabs.Where(Function(t) t.Visible).Select(Function(t) t.Text).ToList
                        Dim Reached As New List(Of String)
                        Dim Press = Sub(X As Integer) Raise(Strip, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, X, 12, 0))
@@ -386,7 +369,7 @@ Public Class WaveformTests
 #Region "Helpers"
 
     ''' <summary>A file of tests/data: the test assembly sits in tests/bin/Debug/net48.</summary>
-    Private Shared Function Data(ByVal Name As String) As String
+    Friend Shared Function Data(ByVal Name As String) As String
         Dim Here = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
         Return Path.GetFullPath(Path.Combine(Here, "..", "..", "..", "data", Name))
     End Function
@@ -422,9 +405,10 @@ Public Class WaveformTests
         Combo.SelectedIndex = Combo.Items.IndexOf(Item)
     End Sub
 
-    ''' <summary>Clears PC file 0 and goes back to the home page.</summary>
-    Private Shared Sub GoHome()
+    ''' <summary>Clears PC file 0, puts the view mode combo back and goes back to the home page.</summary>
+    Friend Shared Sub GoHome()
         DataStructures.ReInitialise_PCDataFileStruct(0, 4)
+        MyProject.Forms.Frm_MainContainer.Cmb_ViewMode.SelectedIndex = -1
         MyProject.Forms.Frm_MainContainer.Btn_WaveformHome.RaiseClick()
     End Sub
 

@@ -53,7 +53,7 @@ Public Class WordReportTests
                        Settings.TemplatePath = Saved(2)
                        Settings.Save()
                        Directory.Delete(Folder, True)
-                       GoHome()
+                       WaveformTests.GoHome()
                    End Try
                End Sub)
     End Sub
@@ -99,7 +99,7 @@ Public Class WordReportTests
                        MySettings.Default.Logopath = Saved
                        File.Delete(Report)
                        File.Delete(Logo)
-                       GoHome()
+                       WaveformTests.GoHome()
                    End Try
                End Sub)
     End Sub
@@ -115,7 +115,7 @@ Public Class WordReportTests
                        Main.Btn_CloseDocument.RaiseClick()
                        Assert.Equal(Enumerable.Repeat("No Word Document Currently Open", 3), Ui.Messages)
                    Finally
-                       GoHome()
+                       WaveformTests.GoHome()
                    End Try
                End Sub)
     End Sub
@@ -151,7 +151,7 @@ Public Class WordReportTests
                    Finally
                        File.Delete(Printed)
                        File.Delete(Preview)
-                       GoHome()
+                       WaveformTests.GoHome()
                    End Try
                End Sub)
     End Sub
@@ -184,21 +184,9 @@ Public Class WordReportTests
         Dim Main = MyProject.Forms.Frm_MainContainer
         Main.Show()
         MyProject.Forms.Frm_PrireTroHomePage.Btn_APB_View.PerformClick()
-        Ui.FileAnswers.Enqueue(Data("alog_dac.dfd"))
+        Ui.FileAnswers.Enqueue(WaveformTests.Data("alog_dac.dfd"))
         Main.Btn_FileOpen.RaiseClick()
         Assert.Empty(Ui.Messages)
         Return Main
-    End Function
-
-    ''' <summary>Clears PC file 0 and goes back to the home page.</summary>
-    Private Shared Sub GoHome()
-        DataStructures.ReInitialise_PCDataFileStruct(0, 4)
-        MyProject.Forms.Frm_MainContainer.Btn_WaveformHome.RaiseClick()
-    End Sub
-
-    ''' <summary>A file of tests/data: the test assembly sits in tests/bin/Debug/net48.</summary>
-    Private Shared Function Data(ByVal Name As String) As String
-        Dim Here = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
-        Return Path.GetFullPath(Path.Combine(Here, "..", "..", "..", "data", Name))
     End Function
 End Class
