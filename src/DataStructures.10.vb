@@ -22,7 +22,7 @@ Partial Public Module DataStructures
         Dim Transmit1_Setting As Integer = 0
 
         On Error GoTo L0
-        If InStr(DataLine, "IZ") >= 0 Then
+        If InStr(DataLine, "IZ") > 0 Then
             Line_Array = Split(DataLine, RS)
             ' Starting at 1 skips the first RS section, which holds the command reply header
             ' rather than a calibration entry.
@@ -485,8 +485,8 @@ L0:
     Public Function Get_Inspection_Plan(ByVal CurrPCIP As Integer, ByVal CurrDFDIP As Integer) As Boolean
         Dim Is_Error As Boolean = False
 
-        ' Any error jumps to L0 and ends the download silently. The remaining steps are skipped
-        ' and the panel stays shown.
+        ' Any error jumps to L0, which reports it, hides the form and returns False. The remaining
+        ' steps are skipped.
         On Error GoTo L0
         'Modified 16 May 2007
 
@@ -519,9 +519,12 @@ L0:
         Application.DoEvents()
         frm_Communications.Hide()
 
-        Exit Function
+        Return True
 
 L0:
+        MsgBox("Failed on Download " & Err.Description)
+        frm_Communications.Hide()
+        Return False
     End Function
     Public Sub SaveInspectionPlan_to_File(ByVal CurrIP As Integer, ByRef Filepath As String)
 

@@ -496,7 +496,7 @@ Partial Public Module DataStructures
         ' start with it are not readings.
         Termination = Chr(4) & vbCr
         'This is a lazy function that is subject to length of array being 75 IE 225 < Data < 275
-        If InStr(DataLine, "IZ") >= 0 Then ' this is a waveform from an EGT meter
+        If InStr(DataLine, "IZ") > 0 Then ' this is a waveform from an EGT meter
             Passes = Split(DataLine, vbGroupSep) ' represesnts the begning of the each reading
             For Passpointer = 1 To Passes.GetUpperBound(0)
 
