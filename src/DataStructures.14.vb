@@ -107,6 +107,9 @@ Partial Public Module DataStructures
         Catch ex As Exception
             ' PT is the zero-based index of the line that failed.
             MsgBox(My.Resources.RS_ErrorCode & "3008 - Error Reading File Data " & CStr(PT))
+            If i > 0 Then
+                PCDataFile(FileNo).IsLoaded = False
+            End If
 
         End Try
     End Sub
