@@ -544,10 +544,21 @@ Partial Public Module DataStructures
 
         'first string should now be the shortened version of the version number; it should be V 5.22
         If InStr(v(0), "V") > 0 Then
-            ' Only leading V characters are removed and the rest of the token is kept, so
-            ' "V5.22G2D2 x" gives "5.22G2D2".
-            GetSoftwareVersion = v(0).TrimStart(CChar("V"))
+            ' Leading V characters are removed; if nothing is left, the next token is used. Only
+            ' the leading digits and dots are kept, so "V 5.22G2D2" and "V5.22G2D2 x" give "5.22".
+            Dim s As String = v(0).TrimStart(CChar("V"))
+            If s = "" AndAlso v.Length > 1 Then s = v(1)
+            s = LeadingNumber(s)
+            If s <> "" Then GetSoftwareVersion = s
         End If
+    End Function
+
+    Private Function LeadingNumber(ByVal s As String) As String
+        Dim n As Integer = 0
+        While n < s.Length AndAlso (Char.IsDigit(s(n)) OrElse s(n) = "."c)
+            n += 1
+        End While
+        Return s.Substring(0, n)
     End Function
 
     ''' <summary>
