@@ -48,7 +48,7 @@ Partial Public Module DataStructures
         Dim Value As String
         Dim AGC As AGCType
         PrintTraceWithFunctionName("Start", GetCurrentMethod.Name)
-        ' On an error the code jumps to Err. No message or End trace is produced, and the function
+        ' On an error the code jumps to Err. A message and the End trace are produced, and the function
         ' returns the default of AGCType instead of the fields already read.
         On Error GoTo Err
 
@@ -59,6 +59,8 @@ Partial Public Module DataStructures
         PrintTraceWithFunctionName("End", GetCurrentMethod.Name)
         Return AGC
 Err:
+        PrintTraceWithFunctionName("End", GetCurrentMethod.Name)
+        MsgBox("Error Downloading AGC Data")
     End Function
 
     Private Sub Write_AGC(ByVal AGC As AGCType)
@@ -151,7 +153,7 @@ Err:
             dull = write_com("WEH", (AVG.NFL.Value))
             dull = write_com("WEI", (AVG.dVK.Value))
             dull = write_com("WEE", (AVG.delay.Value))
-            dull = write_com("REO", (AVG.Trigger.Value))
+            dull = write_com("WEO", (AVG.Trigger.Value))
 
             dull = write_com("WEQ", (AVG.AVGSens.Value))
             dull = write_com("WER", (AVG.AVGRef.Value))
@@ -246,7 +248,7 @@ Err:
         Dim UTILS As UTILType
 
         PrintTraceWithFunctionName("Start", GetCurrentMethod.Name)
-        ' As in Get_AGC, an error returns the default UTILType with no message or End trace.
+        ' As in Get_AGC, an error shows a message and returns the default UTILType.
         On Error GoTo Err
 
         'read on meter
@@ -258,6 +260,8 @@ Err:
         PrintTraceWithFunctionName("End", GetCurrentMethod.Name)
         Return UTILS
 Err:
+        PrintTraceWithFunctionName("End", GetCurrentMethod.Name)
+        MsgBox("Error Downloading UTIL Data")
     End Function
 
     Private Sub Write_UTIL(ByVal UTILS As UTILType)
