@@ -312,9 +312,9 @@ Partial Public Module DataStructures
         TDFD.Serial.Tag = "Serial Number"
         TDFD.Serial.Value = DFD.Serial.Value
 
-        ' SoftwareVer is reset to 0 rather than copied, so the returned record never carries the
-        ' source's value.
-        TDFD.SoftwareVer = 0
+        ' SoftwareVer is copied from the source, so the returned record carries the source's
+        ' value.
+        TDFD.SoftwareVer = DFD.SoftwareVer
         'Cal Panel
         TDFD.CAL.Delay.Value = DFD.CAL.Delay.Value
         TDFD.CAL.Delay.Tag = "Delay"
