@@ -351,7 +351,7 @@ Partial Public Module DataStructures
         Dim PanelIndex = GetNextFreePanelSlot(PCFileIndex)
         System.Threading.Thread.Sleep(250)
 
-        PCDataFile(PCFileIndex).Panels(PanelIndex).IsValid = True
+        PCDataFile(PCFileIndex).Panels(PanelIndex).IsValid = False
 
         ' The file name is set only the first time this file is loaded, so later downloads into
         ' the same file keep it.
@@ -589,7 +589,8 @@ Error_Occured:
 
         ' The steps below run in order. Measuring is stopped and the store location is sent before
         ' the data, so the record is written to DestinationStore. Measuring is restarted only
-        ' after the data. Any error jumps to Critical_Error and skips the remaining commands.
+        ' after the data. Any error jumps to Critical_Error, which skips the remaining commands
+        ' and shows the error text.
         ' Write_AlogData catches its own errors and returns early on a failed wave or Meas write.
         ' In those cases this method still sends the start and final commands.
         On Error GoTo Critical_Error
@@ -626,7 +627,11 @@ Error_Occured:
         'Marker, help with user reported crash. May not be needed anymore.
         Call PrintTraceWithFunctionName("End", System.Reflection.MethodBase.GetCurrentMethod().Name)
 
+        Exit Sub
+
 Critical_Error:
+
+        MsgBox(Err.Description)
 
         Exit Sub
 
