@@ -72,6 +72,7 @@ Partial Public Module DataStructures
         Catch
 
             MsgBox(My.Resources.RS_ErrorCode & "1008")
+            Throw
 
         End Try
 
@@ -109,7 +110,7 @@ Partial Public Module DataStructures
             answer = comms_module.write_com("WYM", "0", False, False, 0, False, vbCr)
             answer = comms_module.write_com("WPS", DestinationStore, False, False, 0, False, vbCr)
 
-            ' Exceptions inside are caught there and shown as 1008, so WSM and ADP are still sent
+            ' Exceptions inside are shown there as 1008 and passed on, so WSM and ADP are not sent
             ' after a partial write.
             Call Write_PanelData(FileIndex, PCStoreIndex)
 
@@ -539,8 +540,7 @@ ErrorHandler:
         Dim FrequencyList() As String = New String() {"1MHz", "2.25MHz", "5MHz", "10MHz", "15MHz", "Wide"}
         Dim FreqStringList() As String = New String() {"1MHz", "2.25MHz", "5MHz", "Wide", "Narrow"}
 
-        ' A failed read is swallowed. Fields not yet read keep their previous values and no error
-        ' is shown.
+        ' A failed read is passed on to the caller. Fields not yet read keep their previous values.
         Try
 
             DFD(CurrDFD).AMP.Contour.Value = comms_module.write_com("RCT", "", False, False, 0, False, vbCr)
@@ -567,6 +567,8 @@ ErrorHandler:
 
         Catch
 
+            Throw
+
         End Try
 
 
@@ -574,8 +576,8 @@ ErrorHandler:
 
     Private Sub Get_CAL(ByVal CurrDFD As Integer)
 
-        ' If one read fails, the remaining calibration fields keep their old values without any
-        ' message.
+        ' If one read fails, the remaining calibration fields keep their old values and the error
+        ' is passed on to the caller.
         Try
 
             DFD(CurrDFD).CAL.Zero.Value = comms_module.write_com("RPZ", "", False, False, 0, False, vbCr)
@@ -586,6 +588,8 @@ ErrorHandler:
             DFD(CurrDFD).CAL.Gain.Value = comms_module.write_com("RGN", "", False, False, 0, False, vbCr)
 
         Catch
+
+            Throw
 
         End Try
 
@@ -650,6 +654,8 @@ ErrorHandler:
 
         Catch
 
+            Throw
+
         End Try
 
     End Sub
@@ -703,6 +709,8 @@ ErrorHandler:
             PrintTraceWithFunctionName("End", System.Reflection.MethodBase.GetCurrentMethod().Name)
 
         Catch
+
+            Throw
 
         End Try
 
@@ -777,6 +785,8 @@ ErrorHandler:
             PrintTraceWithFunctionName("End", System.Reflection.MethodBase.GetCurrentMethod().Name)
 
         Catch
+
+            Throw
 
         End Try
 
