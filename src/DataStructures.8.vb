@@ -356,7 +356,7 @@ hell:
 
             GetWave(CurrDFD, "AAC")
         Else
-            DFD(CurrDFD).AVG.AvgCurveImage.IsValid = True
+            DFD(CurrDFD).AVG.AvgCurveImage.IsValid = False
         End If
 hell:
     End Sub
