@@ -296,9 +296,9 @@ Partial Public Module DataStructures
             dull = write_com("WDH", MEAS.HeightMode.Value, False, False, 0L, False, vbCr)
             dull = write_com("WMH", MEAS.KHeightMode.Value, False, False, 0L, False, vbCr)
             dull = write_com("WFC", MEAS.F2FMode.Value, False, False, 0L, False, vbCr)
-            dull = write_com("WFR", MEAS.F2FBlanking.Value, False, False, 0L, False, vbCr)
+            dull = write_com("WFB", MEAS.F2FBlanking.Value, False, False, 0L, False, vbCr)
             If InStr(dull, "BEL") > 0 Then
-                dull = write_com("WFQ", MEAS.F2FBlanking.Value, False, False, 0L, False, vbCr)
+                dull = write_com("WFB", MEAS.F2FBlanking.Value, False, False, 0L, False, vbCr)
             End If
         Catch ex As Exception
             Utils.PrintTraceWithFunctionName("End", Reflection.MethodInfo.GetCurrentMethod.Name)
@@ -495,7 +495,7 @@ Partial Public Module DataStructures
             ' AMF differs from the one CheckRP gives for the stored curve.
             If Ref_Info_DFD.Modeltype = 1 Then
                 If GetSoftwareVersion(Val) <> CheckRP(DAC, SoftwareVersion) Then
-                    ConvertDACPoints(DAC, GetSoftwareVersion(Val))
+                    ConvertDACPoints(DAC, SoftwareVersion)
 
                 End If
             End If
@@ -569,7 +569,6 @@ Partial Public Module DataStructures
             ' The instrument's generation is the first space-separated token of the AMF reply.
             ' Version 3 is the boundary between the two curve scales handled below.
             SoftwareVer = Utils.StringToInt(TempSoftwareVersion2(0))
-            SoftwareVerFile = CInt(SoftwareVer)
 
             If SoftwareVer >= 3 Then
 
