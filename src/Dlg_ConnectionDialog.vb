@@ -57,9 +57,10 @@ Public Class Dlg_ConnectionDialog
                 Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
             End If
 
-            Btn_Connect.Enabled = True
-            Me.Close()
         End If
+
+        Btn_Connect.Enabled = True
+        Me.Close()
 
     End Sub
 
