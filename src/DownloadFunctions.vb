@@ -116,12 +116,12 @@ Module DownloadFunctions
 
                 If Val(CurrentVersion) < 3 Then  'v2 , compare v2
                     ServerVersionSoftware = ServerVersion
-                    If CurrentVersion < ServerVersion Then
+                    If Val(CurrentVersion) < Val(ServerVersion) Then
                         Update = True
                     End If
                 Else
                     ServerVersionSoftware = ServerVersion2 'v3 compare with v3
-                    If CurrentVersion < ServerVersion2 Then
+                    If Val(CurrentVersion) < Val(ServerVersion2) Then
                         Update = True
                     End If
                 End If
@@ -131,7 +131,7 @@ Module DownloadFunctions
         If ModelType = 2 Then    'kestrel
             Get_Server_Version(ModelType, ServerVersion)
             ServerVersionSoftware = ServerVersion
-            If CurrentVersion < ServerVersion Then
+            If Val(CurrentVersion) < Val(ServerVersion) Then
                 Update = True
             End If
         End If
@@ -360,7 +360,7 @@ Module DownloadFunctions
         'CHECK DOWNOADS.INI FILE FOR UPDATES
         realFilename = Checkfilename
         xflag = InStr(realFilename, ".")
-        StatusLabel1.Text = ""
+        If StatusLabel1 IsNot Nothing Then StatusLabel1.Text = ""
         StatusLabel.Text = ""
         realFilename = local_name & Microsoft.VisualBasic.Strings.Left(realFilename, xflag) & "tmp"
         ini_name = ini_name & Checkfilename
@@ -469,6 +469,9 @@ Module DownloadFunctions
         Dim Noitems As Integer = 0
         Dim GEname As String = "The following files were downloaded:-" & vbCrLf
 
+        If StatusLabel1 Is Nothing Then StatusLabel1 = New Label
+        If StatusLabel2 Is Nothing Then StatusLabel2 = New Label
+
         If ModelType = "FalconV2" Then
             ModelFolderFlag = "\Falcon HexFiles\Falcon V2\"
             FolderFlag = "Falcon_V2/"
@@ -490,7 +493,7 @@ Module DownloadFunctions
         Call Load_DLnames_file(ModelType)
 
         'download files with correct version numbers
-        For i = 1 To Models.Get_MaxUnitNames
+        For i = 0 To Models.Get_MaxUnitNames
             If Not IsPlainFileName(Models.Get_UnitDetails(i).HexFileName) Then
                 StatusLabel1.Text = "ERROR"
                 Continue For
@@ -511,8 +514,8 @@ Module DownloadFunctions
                 StatusLabel1.Text = message
                 StatusLabel2.Text = Models.Get_UnitDetails(i).HexFileName
                 Download_FtpFile(temp_name, New Uri(ini_name), UM_Username, UM_Password)
-                StatusLabel1.Text = "SUCCESS"
                 StatusLabel1.Text = message
+                StatusLabel1.Text = "SUCCESS"
                 StatusLabel2.Text = ""
                 GEname = GEname & vbCrLf & Models.Get_UnitDetails(i).HexFileName
                 filenames(Noitems) = Models.Get_UnitDetails(i).HexFileName
@@ -700,10 +703,10 @@ Module DownloadFunctions
         For i = 0 To SwArray(1).FileSize
             Temp = Trim(SwArray(1).FileArray(CInt(i)))
             If Temp <> "" Then
-                If Temp = "SWVersion" Then
+                If Temp = "SWVersion" AndAlso i < SwArray(1).FileSize Then
                     i = i + 1
                     currentSWversion = Trim(SwArray(1).FileArray(CInt(i)))
-                    i = DFD_Download_File(1).FileSize
+                    i = SwArray(1).FileSize
                 End If
             End If
         Next i
@@ -830,6 +833,7 @@ Module DownloadFunctions
                             LanguageName = Replace(LanguageName, Chr(34), "")
                             Langfilename = Replace(Langfilename, Chr(34), "")
                             Call Models.Add_Language(LangNo, LanguageName, Langfilename)
+                            LangNo = LangNo + 1
                         End If
                         i = i + 1
                         Temp = Trim(DFD_Download_File(0).FileArray(CInt(i)))
