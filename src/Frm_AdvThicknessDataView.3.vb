@@ -454,11 +454,12 @@ Partial Public Class Frm_AdvThicknessDataView
     Private Sub Txt_Rangebox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Rangebox1.KeyPress
         If e.KeyChar = Chr(13) Then
             ' Enter commits the typed value as the new top of band 1, but only if it is lower than
-            ' the current top, so this edit can only narrow band 1. Text that CDbl cannot parse is
-            ' not checked first.
-            If (CDbl(Txt_Rangebox1.Text) < RangeUpperLimit(1)) Then
+            ' the current top and above boundary 0, so this edit can only narrow band 1. Text that
+            ' is not numeric is ignored.
+            If Utils.IsNumeric(Txt_Rangebox1.Text) AndAlso (CDbl(Txt_Rangebox1.Text) < RangeUpperLimit(1)) AndAlso (CDbl(Txt_Rangebox1.Text) > RangeUpperLimit(0)) Then
                 RangeUpperLimit(1) = CDbl(Txt_Rangebox1.Text)
                 Txt_Rangebox1.Text = CStr(RangeUpperLimit(0)) & " - " & CStr(RangeUpperLimit(1))
+                Txt_Rangebox2.Text = CStr(RangeUpperLimit(1)) & " - " & CStr(RangeUpperLimit(2))
                 Populate_Grid(Current_IP, 2)
             End If
         End If
@@ -491,8 +492,8 @@ Partial Public Class Frm_AdvThicknessDataView
     Private Sub Txt_Rangebox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Rangebox2.KeyPress
         If e.KeyChar = Chr(13) Then
             ' The new boundary 2 must lie strictly between boundaries 1 and 3 so the bands stay in
-            ' order. Out-of-range input is dropped, but both labels are still redrawn.
-            If (CDbl(Txt_Rangebox2.Text) < RangeUpperLimit(3)) And (CDbl(Txt_Rangebox2.Text) > RangeUpperLimit(1)) Then RangeUpperLimit(2) = CDbl(Txt_Rangebox2.Text)
+            ' order. Out-of-range or non-numeric input is dropped, but both labels are still redrawn.
+            If Utils.IsNumeric(Txt_Rangebox2.Text) AndAlso (CDbl(Txt_Rangebox2.Text) < RangeUpperLimit(3)) AndAlso (CDbl(Txt_Rangebox2.Text) > RangeUpperLimit(1)) Then RangeUpperLimit(2) = CDbl(Txt_Rangebox2.Text)
             Txt_Rangebox2.Text = CStr(RangeUpperLimit(1)) & " - " & CStr(RangeUpperLimit(2))
             ' Boundary 2 is shared by bands 2 and 3, so both labels are rewritten.
             Txt_Rangebox3.Text = CStr(RangeUpperLimit(2)) & " - " & CStr(RangeUpperLimit(3))
