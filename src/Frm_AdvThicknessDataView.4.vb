@@ -20,8 +20,8 @@ Partial Public Class Frm_AdvThicknessDataView
         If (e.KeyChar = Chr(13)) Then
             ' A new limit is kept only if it lies strictly between its neighbours, so
             ' RangeUpperLimit stays strictly increasing. Otherwise it is ignored and the old range
-            ' is shown again. The text must convert with CDbl.
-            If (CDbl(Txt_Rangebox3.Text) < RangeUpperLimit(4)) And (CDbl(Txt_Rangebox3.Text) > RangeUpperLimit(2)) Then
+            ' is shown again. Text that is not a number is ignored too.
+            If IsNumeric(Txt_Rangebox3.Text) AndAlso ((CDbl(Txt_Rangebox3.Text) < RangeUpperLimit(4)) And (CDbl(Txt_Rangebox3.Text) > RangeUpperLimit(2))) Then
                 RangeUpperLimit(3) = CDbl(Txt_Rangebox3.Text)
             End If
 
@@ -70,7 +70,7 @@ Partial Public Class Frm_AdvThicknessDataView
         If (e.KeyChar = Chr(13)) Then
             ' Same rule as box 3: RangeUpperLimit(3) < new value < RangeUpperLimit(5), or the
             ' value is ignored.
-            If (CDbl(Txt_Rangebox4.Text) < RangeUpperLimit(5)) And (CDbl(Txt_Rangebox4.Text) > RangeUpperLimit(3)) Then
+            If IsNumeric(Txt_Rangebox4.Text) AndAlso ((CDbl(Txt_Rangebox4.Text) < RangeUpperLimit(5)) And (CDbl(Txt_Rangebox4.Text) > RangeUpperLimit(3))) Then
                 RangeUpperLimit(4) = CDbl(Txt_Rangebox4.Text)
             End If
 
@@ -108,7 +108,7 @@ Partial Public Class Frm_AdvThicknessDataView
     Private Sub Txt_Rangebox5_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Rangebox5.KeyPress
         If (e.KeyChar = Chr(13)) Then
             ' The value is kept only strictly between RangeUpperLimit(4) and RangeUpperLimit(6).
-            If (CDbl(Txt_Rangebox5.Text) < RangeUpperLimit(6)) And (CDbl(Txt_Rangebox5.Text) > RangeUpperLimit(4)) Then
+            If IsNumeric(Txt_Rangebox5.Text) AndAlso ((CDbl(Txt_Rangebox5.Text) < RangeUpperLimit(6)) And (CDbl(Txt_Rangebox5.Text) > RangeUpperLimit(4))) Then
                 RangeUpperLimit(5) = CDbl(Txt_Rangebox5.Text)
             End If
 
@@ -146,7 +146,7 @@ Partial Public Class Frm_AdvThicknessDataView
     Private Sub Txt_Rangebox6_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Rangebox6.KeyPress
         If (e.KeyChar = Chr(13)) Then
             ' The value is kept only strictly between RangeUpperLimit(5) and RangeUpperLimit(7).
-            If (CDbl(Txt_Rangebox6.Text) < RangeUpperLimit(7)) And (CDbl(Txt_Rangebox6.Text) > RangeUpperLimit(5)) Then
+            If IsNumeric(Txt_Rangebox6.Text) AndAlso ((CDbl(Txt_Rangebox6.Text) < RangeUpperLimit(7)) And (CDbl(Txt_Rangebox6.Text) > RangeUpperLimit(5))) Then
                 RangeUpperLimit(6) = CDbl(Txt_Rangebox6.Text)
             End If
 
@@ -184,7 +184,7 @@ Partial Public Class Frm_AdvThicknessDataView
     Private Sub Txt_Rangebox7_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Rangebox7.KeyPress
         If (e.KeyChar = Chr(13)) Then
             ' The value is kept only strictly between RangeUpperLimit(6) and RangeUpperLimit(8).
-            If (CDbl(Txt_Rangebox7.Text) < RangeUpperLimit(8)) And (CDbl(Txt_Rangebox7.Text) > RangeUpperLimit(6)) Then
+            If IsNumeric(Txt_Rangebox7.Text) AndAlso ((CDbl(Txt_Rangebox7.Text) < RangeUpperLimit(8)) And (CDbl(Txt_Rangebox7.Text) > RangeUpperLimit(6))) Then
                 RangeUpperLimit(7) = CDbl(Txt_Rangebox7.Text)
             End If
 
@@ -222,7 +222,7 @@ Partial Public Class Frm_AdvThicknessDataView
     Private Sub Txt_Rangebox8_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Rangebox8.KeyPress
         If (e.KeyChar = Chr(13)) Then
             ' The value is kept only strictly between RangeUpperLimit(7) and RangeUpperLimit(9).
-            If (CDbl(Txt_Rangebox8.Text) < RangeUpperLimit(9)) And (CDbl(Txt_Rangebox8.Text) > RangeUpperLimit(7)) Then
+            If IsNumeric(Txt_Rangebox8.Text) AndAlso ((CDbl(Txt_Rangebox8.Text) < RangeUpperLimit(9)) And (CDbl(Txt_Rangebox8.Text) > RangeUpperLimit(7))) Then
                 RangeUpperLimit(8) = CDbl(Txt_Rangebox8.Text)
             End If
 
@@ -268,7 +268,7 @@ Partial Public Class Frm_AdvThicknessDataView
     Private Sub Txt_Rangebox9_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Rangebox9.KeyPress
         If (e.KeyChar = Chr(13)) Then
             ' The value is kept only strictly between RangeUpperLimit(8) and RangeUpperLimit(10).
-            If (CDbl(Txt_Rangebox9.Text) < RangeUpperLimit(10)) And (CDbl(Txt_Rangebox9.Text) > RangeUpperLimit(8)) Then
+            If IsNumeric(Txt_Rangebox9.Text) AndAlso ((CDbl(Txt_Rangebox9.Text) < RangeUpperLimit(10)) And (CDbl(Txt_Rangebox9.Text) > RangeUpperLimit(8))) Then
                 RangeUpperLimit(9) = CDbl(Txt_Rangebox9.Text)
             End If
 
@@ -313,7 +313,7 @@ Partial Public Class Frm_AdvThicknessDataView
         If (e.KeyChar = Chr(13)) Then
             ' The last range has no upper neighbour, so only the lower bound is checked. Any value
             ' above RangeUpperLimit(9) is accepted.
-            If (CDbl(Txt_Rangebox10.Text) > RangeUpperLimit(9)) Then
+            If IsNumeric(Txt_Rangebox10.Text) AndAlso (CDbl(Txt_Rangebox10.Text) > RangeUpperLimit(9)) Then
                 RangeUpperLimit(10) = CDbl(Txt_Rangebox10.Text)
             End If
 
@@ -488,6 +488,7 @@ Partial Public Class Frm_AdvThicknessDataView
         GrdView_Thicknesses.Height = Initial_Height
 
         GridImage.Save(FullFilePath)
+        GridImage.Dispose()
 
     End Sub
 
