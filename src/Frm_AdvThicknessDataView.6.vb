@@ -78,6 +78,7 @@ Partial Public Class Frm_AdvThicknessDataView
     Private Sub Trv_Plans_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Trv_Plans.DoubleClick
         Dim Selected_IP As Integer
 
+        If Trv_Plans.SelectedNode Is Nothing Then Exit Sub
         Selected_IP = CInt(Trv_Plans.SelectedNode.Tag)
         If Selected_IP > 0 Then
             Call Switch_to_Inspection_Plan(Selected_IP)
@@ -245,6 +246,8 @@ Partial Public Class Frm_AdvThicknessDataView
 
             ' Invalid plans add no rows.
             If InspectionPlans(Current_IP).IsValid Then
+
+                MaxColm = 0
 
                 If InspectionPlans(Current_IP).ISP_Settings.Grid_Mode = GridMode.TwoD Then
                     MaxColm = 1
