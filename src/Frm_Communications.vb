@@ -35,8 +35,10 @@ Public Class Frm_Communications
     Private Sub Frm_Communications_Layout(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
 
         Me.Opacity = 20
-        ' This runs on every layout pass, so each one resets the bar to 0.
-        Pbar_Download.Value = 0
+        ' Layout passes raised by Label1 moving or resizing keep the bar; other passes reset it to 0.
+        If Not e.AffectedControl Is Label1 Then
+            Pbar_Download.Value = 0
+        End If
         System.Windows.Forms.Application.DoEvents()
 
     End Sub
