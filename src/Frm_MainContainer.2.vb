@@ -88,7 +88,9 @@ Partial Public Class Frm_MainContainer
     End Function
 
     Private Sub Rib_MainMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rib_Menu.Click
+#If DEBUG Then
         MsgBox("This has been Clicksed")
+#End If
     End Sub
 
     Private Sub Ctx_MenuTheme_Opened(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ctx_MenuTheme.Opened
