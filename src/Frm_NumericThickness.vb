@@ -73,6 +73,11 @@ Public Class Frm_NumericThickness
         Exit Sub
 Uname:
         Lbl_Status.Text = "Error in download..."
+        PROCESS_STARTED = False
+        Resume CloseUnit
+CloseUnit:
+        On Error Resume Next
+        write_com("ALM", "", False, False, 0L, False, vbCr)
 
     End Sub
 
@@ -144,7 +149,8 @@ Uname:
         Flx_ThicknessData.Rows.Count = 1
         Flx_ThicknessData.Rows.Count = 3
 
-        ' This loop exits only when a whole line reads exactly "complete".
+        ' This loop exits when a whole line reads exactly "complete", or when nothing comes for
+        ' 15 seconds.
         While str_ReadIn <> "complete"
             str_ReadIn = ""
             data = ""
@@ -152,6 +158,7 @@ Uname:
             ' return itself is dropped.
             While data <> Chr(13)
                 'Grab the data from the buffer as it comes in and look for the terminating char
+                If DateAndTime.Timer > timeOut Then Exit Function
                 data = Read_Data_Buffer()
                 If data <> Chr(13) Then
                     str_ReadIn = str_ReadIn & data
