@@ -243,7 +243,7 @@ Partial Public Class Frm_PrireTroWaveform
         Lbl_Distance.Text = DFD.MEAS.Distance.Value
 
         If DFD.MEAS.height.Value <> "" Then
-            If Val(DFD.MEAS.height.Value >= 2000) Then
+            If Val(DFD.MEAS.height.Value) >= 2000 Then
                 Lbl_Height.Text = "--"
                 ReportData.MEAS.height.Value = Lbl_Height.Text
             Else
@@ -430,7 +430,7 @@ Partial Public Class Frm_PrireTroWaveform
         If DFD.AGC.mode.Value = "1" Then
             TAB_AGC.Visible = True
 
-            Lbl_AGC_Mode.Text = IsTextNumeric(TrigArray, DFD.AGC.mode.Value)
+            Lbl_AGC_Mode.Text = IsTextNumeric({"Off", "On"}, DFD.AGC.mode.Value)
             ReportData.AGC.mode.Value = Lbl_AGC_Mode.Text
 
             ' The "%" is added here, so the report height carries the percent sign too.
