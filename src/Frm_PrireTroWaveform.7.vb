@@ -222,8 +222,8 @@ Partial Public Class Frm_PrireTroWaveform
             ' With no gauge connected the confirmed request does nothing.
             If Frm_MainContainer.Get_DFDConnected_State Then
                 Btn_Download.Enabled = False
-                ' Progress updates go to the quick download bar until the Finally block restores
-                ' the transfer bar.
+                ' Progress updates go to the quick download bar until the Finally block or the
+                ' timeout branch restores the transfer bar.
                 Download_ProgressBar = Quickdownload_Progress
                 'open Frm_Communications
                 'centre the communications form on screen
@@ -260,6 +260,8 @@ Partial Public Class Frm_PrireTroWaveform
                         Btn_Download.Enabled = True
                     End Try
                 Else 'timeout error
+                    Frm_Communications.Hide()
+                    Download_ProgressBar = Transfer_ProgressBar 'Exit retrieve from DFD
                     MsgBox(My.Resources.RS_CommError)
                 End If
                 ' The button is enabled again on both the success and timeout paths.
