@@ -42,7 +42,7 @@ Public Class Frm_TransferView
     Public Function SetValidDFDPanelsState(ByVal index As Int32, Optional ByVal State As Boolean = False) As Boolean
         Dim StateSet As Boolean = False
 
-        If (index < ValidDFDPanels.GetUpperBound(0)) Then
+        If (index <= ValidDFDPanels.GetUpperBound(0)) Then
 
             ValidDFDPanels(index).IsValid = State
             If (State = True) Then
@@ -468,6 +468,10 @@ Public Class Frm_TransferView
 
     Private Sub LstView_DFDMem_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles LstView_DFDMem.DragOver
         Application.DoEvents()
+        If (LstView_PCMem.SelectedIndices.Count = 0) Then
+            e.Effect = DragDropEffects.None
+            Exit Sub
+        End If
         ' << Allow copy if transfer type is Alog, PC is % 
         ' and Alog in DFD is the same model type as the selected source) >>
         If (SelectedViewType = 2) Then ' << Alogs
@@ -1243,7 +1247,7 @@ Public Class Frm_TransferView
                 If (SelectedViewType = 1) Then
                     temp_Item = Store_Current_Waveform()
 
-                    For index = 0 To DFDTransferArray.GetUpperBound(0)
+                    For index = 0 To DFDTransferIndices.Count - 1
                         Lbl_ProgressMessage.Text = "Downloading PANEL : " + (DFDTransferArray(index)).ToString
                         If (ValidDFDPanels(DFDTransferArray(index)).IsValid = True) Then
                             Application.DoEvents()
@@ -1262,7 +1266,7 @@ Public Class Frm_TransferView
 
                 ElseIf (SelectedViewType = 2) Then
                     temp_Item = Store_Current_Waveform()
-                    For index = 0 To DFDTransferArray.GetUpperBound(0)
+                    For index = 0 To DFDTransferIndices.Count - 1
                         If (ValidDFDALogs(DFDTransferArray(index)).IsValid = True) Then
                             Lbl_ProgressMessage.Text = "Downloading ALOG : " + (DFDTransferArray(index)).ToString
                             Application.DoEvents()
@@ -1279,7 +1283,7 @@ Public Class Frm_TransferView
                     Populate_PCAlogs()
                     Restore_Current_Configuration(temp_Item)
                 Else
-                    For index = 0 To DFDTransferArray.GetUpperBound(0)
+                    For index = 0 To DFDTransferIndices.Count - 1
                         If (ValidDFDBScans(DFDTransferArray(index)).IsValid = True) Then
                             Lbl_ProgressMessage.Text = "Downloading BScan : " + DFDTransferArray(index).ToString
                             Status = write_com("ARM", "", False, False, 0, False, vbCr)
@@ -1294,7 +1298,7 @@ Public Class Frm_TransferView
                     ' NO current configuration is stored in the DFD for BScans
                 End If
             ElseIf (TransferMode = 2) Then
-                For index = 0 To DFDTransferArray.GetUpperBound(0)
+                For index = 0 To DFDTransferIndices.Count - 1
                     If (ValidDFDInsplan(DFDTransferArray(index)).IsValid = True) Then
                         Lbl_ProgressMessage.Text = "Downloading Plan : " + ValidDFDInsplan(DFDTransferArray(index)).PlanName
                         Status = write_com("ARM", "", False, False, 0, False, vbCr)
@@ -1368,7 +1372,7 @@ Public Class Frm_TransferView
                         MsgBox("Only Valid Alogs for DFD Model Will be Transferred", MsgBoxStyle.Information)
 
                         DFDTransferIndex = Store_Current_Waveform()
-                        For index = 0 To ValidDFDPanels.GetUpperBound(0)
+                        For index = 0 To CInt(AppGlobals.MaxAlogsInFile)
                             If (PCDataFile(0).Alogs(index).IsValid = True And Get_TransFail() = False) Then
                                 Lbl_ProgressMessage.Text = "Uploading ALOG : " + index.ToString
                                 Application.DoEvents()
@@ -1458,9 +1462,9 @@ Public Class Frm_TransferView
                             Lbl_ProgressMessage.Text = "Uploading ALOG : S:" & UploadDetailsArray(index).PCSource & " To DFD:" & UploadDetailsArray(index).DFDDestination
                             Application.DoEvents()
                             Write_Alog(0, UploadDetailsArray(index).PCSource, UploadDetailsArray(index).DFDDestination)
-                            LstView_DFDMem.Items(UploadDetailsArray(index).PCSource).ImageIndex = 3
+                            LstView_DFDMem.Items(UploadDetailsArray(index).DFDDestination - 1).ImageIndex = 3
 
-                            LstView_DFDMem.RedrawItems(UploadDetailsArray(index).PCSource - 1, UploadDetailsArray(index).PCSource - 1, False)
+                            LstView_DFDMem.RedrawItems(UploadDetailsArray(index).DFDDestination - 1, UploadDetailsArray(index).DFDDestination - 1, False)
                         End If
 
                     Next
@@ -1573,9 +1577,9 @@ Public Class Frm_TransferView
             Delay(10)
             Status = write_com("ABA", "", False, False, 0, False, vbCr)
             Delay(10)
-            Status = write_com("WAS 1", "", False, False, 0, False, vbCr)
+            Status = write_com("WBN 1", "", False, False, 0, False, vbCr)
 
-            ReInitialise_ValidDFDALogs()
+            ReInitialise_ValidBscans()
             Store_Memory("", 0, 0)
             Refresh_DFDList()
             Update_DFDAlogs()
