@@ -266,10 +266,10 @@ Module Graphical_Display
                 minVals(count + 1).Value = -1
             End If
             If maxVals(count + 1).Value = 2550 Then
-                minVals(count + 1).Value = -1
+                maxVals(count + 1).Value = -1
             End If
 
-            If (minVals(count).Value >= 0) And (minVals(count).Value >= 0) And (minVals(count + 1).Value >= 0) And (minVals(count + 1).Value >= 0) Then
+            If (minVals(count).Value >= 0) And (maxVals(count).Value >= 0) And (minVals(count + 1).Value >= 0) And (maxVals(count + 1).Value >= 0) Then
                 ' Both points above 200 are off the 200-unit scale. Clearing AVGDelay makes the
                 ' next drawn segment start fresh.
                 If (minVals(count + 1).Value > 200) And (minVals(count).Value > 200) Then
@@ -307,6 +307,10 @@ Module Graphical_Display
                 End If
             End If
         Next count
+        DacPen.Dispose()
+        BreakPen.Dispose()
+        DacBrush.Dispose()
+        myfont.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the record's A-scan envelope and the start and end range values under the grid.
