@@ -13,10 +13,13 @@ Module SpreadGearFunctions
         Dim CellValue As String
 
         WorkBook.GetLock()
-        cell = WorkBook.ActiveWorksheet.Cells(CellReference)
-        ' Text returns the cell's formatted display text, not its underlying value.
-        CellValue = cell.Text
-        WorkBook.ReleaseLock()
+        Try
+            cell = WorkBook.ActiveWorksheet.Cells(CellReference)
+            ' Text returns the cell's formatted display text, not its underlying value.
+            CellValue = cell.Text
+        Finally
+            WorkBook.ReleaseLock()
+        End Try
         GetValueFromCell = CellValue
     End Function
 
@@ -75,8 +78,8 @@ Module SpreadGearFunctions
             cell = WorkBook.ActiveWorksheet.Cells(CellReference)
             cell.Value = CellValue
         Finally
+            WorkBook.ReleaseLock()
         End Try
-        WorkBook.ReleaseLock()
     End Sub
 
     Public Sub SetCell_to_Value_ByRef(ByVal WorkBook As SpreadsheetGear.Windows.Forms.WorkbookView, ByVal Row As Integer, ByVal Col As Integer, ByVal CellValue As String)
@@ -91,8 +94,8 @@ Module SpreadGearFunctions
             cell = WorkBook.ActiveWorksheet.Cells(Row, Col)
             cell.Value = CellValue
         Finally
+            WorkBook.ReleaseLock()
         End Try
-        WorkBook.ReleaseLock()
     End Sub
 
     Public Function Get_ColAlpha_From_Int(ByVal ColumnNumber As Integer) As String
