@@ -73,6 +73,7 @@ Module Utils
 #End Region
 
     Private tracer As clsWriteLog
+    Private sharedRnd As New System.Random()
 
 #Region "Text / Number Functions"
     ''' <summary>
@@ -214,8 +215,6 @@ Module Utils
     End Function
 
     Public Function RandomNumber(ByVal MaxNumber As Integer, Optional ByVal MinNumber As Integer = 0) As Integer
-        Dim rnd As System.Random
-        rnd = New System.Random(DateTime.Now.Millisecond)
         Dim temp As Integer
 
         If MinNumber > MaxNumber Then
@@ -226,7 +225,7 @@ Module Utils
 
         ' The upper bound is exclusive. RandomNumber(10) returns 0 to 9, and equal bounds return
         ' MinNumber.
-        Return rnd.Next(MinNumber, MaxNumber)
+        Return sharedRnd.Next(MinNumber, MaxNumber)
     End Function
 
     ''' <summary>
@@ -433,6 +432,7 @@ Module Utils
         Dim sFile As String = filePath & "\" & fileName & fileExtension
 
         Dim sw As New System.IO.StreamWriter(sFile, False)
+        Try
 
         sw.WriteLine("<?xml version=""1.0""?>")
         ' This processing instruction tells Windows to open the XML file with Excel rather than a
@@ -488,7 +488,9 @@ Module Utils
         sw.WriteLine("</ss:Worksheet>")
         sw.WriteLine("</ss:Workbook>")
 
-        sw.Close()
+        Finally
+            sw.Close()
+        End Try
 
         Dim hWnd As Integer = 1
 
