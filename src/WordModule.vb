@@ -110,6 +110,8 @@ Module WordModule
                     Catch ex As Exception
                         MsgBox("Unable to Create Microsoft Word Document")
                         Word_Document_Open = False
+                        PrintMsgOnQuitDocument = False
+                        .Quit(SaveChanges:=Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
                         Exit Sub
                     End Try
 
@@ -207,6 +209,8 @@ Module WordModule
             doc.SaveAs(fName)
         Catch ex As Exception
             MsgBox("Unable to Create Microsoft Word Document")
+            PrintMsgOnQuitDocument = False
+            Word.Quit(WdSaveOptions.wdDoNotSaveChanges)
             Return False
         End Try
         Word.ActiveWindow.ActivePane.View.SeekView = WdSeekView.wdSeekCurrentPageFooter
