@@ -222,7 +222,8 @@ Public Class DataViewTests
     ''' <summary>
     ''' Auto Range splits the typed limits into ten bands and labels the boxes; a left click leaves a
     ''' box's upper limit to edit, Enter keeps a value lying between its neighbours (readings move
-    ''' band) and drops one that does not; limits that are not numbers are refused.
+    ''' band, the next box shows the new limit) and drops one that does not or is not a number;
+    ''' limits that are not numbers are refused.
     ''' </summary>
     <Fact>
     Public Sub RangeBands_AutoRangeLabelsAndEditedLimits()
@@ -246,6 +247,11 @@ Public Class DataViewTests
                    View.Txt_Rangebox2.Text = "20"
                    Raise(View.Txt_Rangebox2, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
                    Assert.Equal("12 - 12.5", View.Txt_Rangebox2.Text)
+                   Raise(View.Txt_Rangebox3, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
+                   Assert.Equal("12.5 - 16", View.Txt_Rangebox3.Text)
+                   View.Txt_Rangebox1.Text = "11"
+                   Raise(View.Txt_Rangebox1, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
+                   Assert.Equal({"10 - 11", "11 - 12.5"}, {View.Txt_Rangebox1.Text, View.Txt_Rangebox2.Text})
 
                    View.Txt_RangeboxMax.Text = "thick"
                    View.Btn_AutoRange.PerformClick()

@@ -184,8 +184,11 @@ Public Class TransferTests
                        Transfer.LstView_DFDMem.Items(3).Selected = True
                        Transfer.Btn_DFD_PC_Selected.PerformClick()
                        Assert.Equal({"PLATE"}, PCList(1))
-                       Transfer.LstView_PCMem.Items(0).Selected = True
                        Dim DFD = Transfer.LstView_DFDMem
+                       Dim Over = New DragEventArgs(New DataObject("0,"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+                       Raise(DFD, "OnDragOver", Over)
+                       Assert.Equal(DragDropEffects.None, Over.Effect)
+                       Transfer.LstView_PCMem.Items(0).Selected = True
                        Dim R = DFD.GetItemRect(2)
                        Dim At = DFD.PointToScreen(New Point(R.X + R.Width \ 2, R.Y + R.Height \ 2))
                        Raise(DFD, "OnDragDrop", New DragEventArgs(New DataObject("0,1"), 0, At.X, At.Y, DragDropEffects.Copy, DragDropEffects.Copy))
