@@ -299,7 +299,7 @@ Partial Public Class Frm_PrireTroWaveform
     Private Sub Trv_Alogs_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         '2.00.05 - Select Alog after Double Click (Previously a Single Click was used. However, that caused a lot of problems)
-        If SelectedNode Is Nothing Then SelectedNode = CType(0, String)
+        If SelectedNode Is Nothing Then SelectedNode = "0"
 
         ' An invalid entry leaves every viewport unchanged.
         If DFD(CInt(SelectedNode)).IsValid Then
@@ -331,7 +331,7 @@ Partial Public Class Frm_PrireTroWaveform
     Private Sub Atv_Panels_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
 
         '2.00.05 - Select Alog after Double Click (Previously a Single Click was used. However, that caused a lot of problems)
-        If SelectedNode Is Nothing Then SelectedNode = CType(0, String)
+        If SelectedNode Is Nothing Then SelectedNode = "0"
 
         If DFD(CInt(SelectedNode)).IsValid Then
 
