@@ -77,13 +77,13 @@ Partial Public Module DataStructures
                     OutString = OutString & MeasurementSep & InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).Reading_Loc_x
                     OutString = OutString & FieldSep & InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).Reading_Loc_y
                     OutString = OutString & FieldSep & InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).Thickness
-                    OutString = OutString & FieldSep & InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).NotesLine(0)
-                    ' The four note values are joined with no separator. Read_Readings_Line takes
-                    ' them back one character each, so each note must be a single character. For
-                    ' example, notes 1,0,2,0 are written as "1020".
-                    OutString = OutString & InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).NotesLine(1)
-                    OutString = OutString & InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).NotesLine(2)
-                    OutString = OutString & InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).NotesLine(3)
+                    OutString = OutString & FieldSep & Hex(InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).NotesLine(0))
+                    ' The four note values are joined with no separator, each as one hex digit.
+                    ' Read_Readings_Line takes them back one character each. For example, notes
+                    ' 1,0,12,0 are written as "10C0".
+                    OutString = OutString & Hex(InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).NotesLine(1))
+                    OutString = OutString & Hex(InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).NotesLine(2))
+                    OutString = OutString & Hex(InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).NotesLine(3))
                     ' This gives five fields per reading (x, y, thickness, notes, flag), which is
                     ' the count Read_Readings_Line requires.
                     OutString = OutString & FieldSep & InspectionPlans(CurrIP).ThicknessReadings(Loc_Y, Loc_x).Waveform_TFlag
@@ -382,7 +382,7 @@ Partial Public Module DataStructures
         Dim ReadingLoc_x As Integer
         Dim ReadingLoc_y As Integer
         Dim PassPointer As Integer
-        Dim HexReading As Integer
+        Dim HexReading As String
         Dim HexString As String
 
         Passes = Split(DataLine, vbGroupSep) ' represesnts the begning of the each reading
@@ -422,10 +422,10 @@ Partial Public Module DataStructures
 
                 ' The rightmost character maps to NotesLine(0). With "2100", NotesLine(0) and (1)
                 ' get 0, (2) gets 1 and (3) gets 2.
-                InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).NotesLine(0) = Val(HexString.Chars(3))
-                InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).NotesLine(1) = Val(HexString.Chars(2))
-                InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).NotesLine(2) = Val(HexString.Chars(1))
-                InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).NotesLine(3) = Val(HexString.Chars(0))
+                InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).NotesLine(0) = Val("&H" & HexString.Chars(3))
+                InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).NotesLine(1) = Val("&H" & HexString.Chars(2))
+                InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).NotesLine(2) = Val("&H" & HexString.Chars(1))
+                InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).NotesLine(3) = Val("&H" & HexString.Chars(0))
                 InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).Waveform_TFlag = CurrPassLine(4)
                 InspectionPlans(CurrIP).ThicknessReadings(ReadingLoc_y, ReadingLoc_x).IsValid = True
                 'Set status of plan 
@@ -454,7 +454,7 @@ Partial Public Module DataStructures
         ReDim InspectionPlans(CurrIP).PreviousReadings(Val(InspectionPlans(CurrIP).ISP_Settings.Grid_Row_Max), Val(InspectionPlans(CurrIP).ISP_Settings.Grid_Colm_Max))
 
         ' Element 0 is the identifier.
-        For PassPointer = 1 To Passes.GetUpperBound(0) - 1
+        For PassPointer = 1 To Passes.GetUpperBound(0)
 
             CurrPassLine = Split(Passes(PassPointer), vbRecordSep)  'should be single record in here to analyse
 

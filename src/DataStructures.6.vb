@@ -343,8 +343,8 @@ Partial Public Module DataStructures
         'Allows for simple call back to dialog and continue on error
         Frm_Communications.SetProgresBar(0)
 
-        ' Any runtime error jumps to Error_Occured and ends the method with no message. Fields
-        ' read before the error stay in the slot.
+        ' Any runtime error jumps to Error_Occured, which shows the error and ends the method.
+        ' Fields read before the error stay in the slot, which stays marked invalid.
         On Error GoTo Error_Occured
 
         Dim loop_index As Integer
@@ -443,8 +443,10 @@ Partial Public Module DataStructures
         ' Labels are applied only after a complete download. An error jumps past this line and
         ' leaves the slot unlabelled.
         ApplyTags(PCDataFile(PCFileIndex).Panels(PanelIndex))
+        Exit Sub
 
 Error_Occured:
+        MsgBox(Err.Description)
 
     End Sub
 
@@ -575,8 +577,10 @@ Error_Occured:
         PCDataFile(PCFileIndex).Alogs(ALogIndex).IsValid = True
 
         ApplyTags(PCDataFile(PCFileIndex).Alogs(ALogIndex))
+        Exit Sub
 
 Error_Occured:
+        MsgBox(Err.Description)
 
     End Sub
 

@@ -528,7 +528,7 @@ Module DownloadFunctions
             End Try
         Next
 
-        For i = 0 To Models.Get_MaxUnitNames - 1
+        For i = 0 To Models.Get_MaxLangNames
             If Not IsPlainFileName(Models.Get_Language(i).LanguageFile) Then
                 StatusLabel2.Text = "ERROR"
                 Continue For

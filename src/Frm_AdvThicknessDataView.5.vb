@@ -41,7 +41,7 @@ Partial Public Class Frm_AdvThicknessDataView
                 ' Readings are written only when both the row and column counts match the plan
                 ' exactly. Otherwise the workbook stays loaded but untouched.
                 If (StartingCell = InspectionPlans(Current_IP).ISP_Settings.Grid_Row_Max And ColumnEnd = InspectionPlans(Current_IP).ISP_Settings.Grid_Colm_Max) Then
-                    SpreadGearFunctions.Set_Active_Worksheet(WBk_View_Mapping, InspectionPlans(Current_IP).ISP_Settings.Location_ID)
+                    SpreadGearFunctions.Set_Active_Worksheet(WBk_View_Mapping, If(InspectionPlans(Current_IP).ISP_Settings.Location_ID = "", "Inspection Plan", InspectionPlans(Current_IP).ISP_Settings.Location_ID))
                     For Count1 = 0 To InspectionPlans(Current_IP).ISP_Settings.Grid_Row_Max - 1
                         For Count2 = 0 To InspectionPlans(Current_IP).ISP_Settings.Grid_Colm_Max - 1
                             ' Column letters start at B and rows at 2 because row 1 and column A

@@ -334,7 +334,7 @@ Public Class DataViewTests
     ''' <summary>
     ''' Job: Build Plan Workbook makes the settings and readings sheets and shows them; Plan View
     ''' shows them again; Save Workbook writes them; the saved workbook merges the plan's readings
-    ''' back in.
+    ''' back in, on the "Inspection Plan" sheet for a plan without a location name.
     ''' </summary>
     <Fact>
     Public Sub PlanWorkbook_BuildShowSaveAndMergeBack()
@@ -364,6 +364,15 @@ Public Class DataViewTests
                    Assert.True(View.Grp_Excel.Visible)
                    Dim Merged = View.WBk_View_Mapping.ActiveWorkbook
                    Assert.Equal({"12.52", "100000", "4.8", "26.1"}, {"B2", "B3", "C3", "D2"}.Select(Function(a) Cell(Merged, "BOILER A", a)).ToArray())
+
+                   InspectionPlans(Array.FindIndex(InspectionPlans, Function(p) p.ISP_Settings.Location_ID = "BOILER A")).ISP_Settings.Location_ID = ""
+                   Main.Btn_SaveIP.RaiseClick()
+                   Ui.FileAnswers.Enqueue(Path.Combine(Folder, "blank.xls"))
+                   Main.Btn_SaveExcelFile.RaiseClick()
+                   Ui.FileAnswers.Enqueue(Path.Combine(Folder, "blank.xls"))
+                   Main.Btn_ExportData.RaiseClick()
+                   Assert.Empty(Ui.Messages)
+                   Assert.Equal("100000", Cell(View.WBk_View_Mapping.ActiveWorkbook, "Inspection Plan", "B3"))
                End Sub)
     End Sub
 

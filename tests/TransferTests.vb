@@ -443,7 +443,8 @@ Public Class TransferTests
 
     ''' <summary>
     ''' The AIZ7 and AIZ9 replies: readings land at their grid place (outside the grid they are
-    ''' dropped); an A-scan (flag 10) gives max and min pairs, a B-scan (flag 11) single values.
+    ''' dropped), the notes one per hex digit; an A-scan (flag 10) gives max and min pairs, a
+    ''' B-scan (flag 11) single values.
     ''' </summary>
     <Fact>
     Public Sub AizReadingsAndWaveformReplies_FillGridCells()
@@ -461,6 +462,8 @@ Public Class TransferTests
                        Assert.Equal({0.0, 1, 249}, {Cells(1, 2).WaveFormdataMax(0), Cells(1, 2).WaveFormdataMax(1), Cells(1, 2).WaveFormdataMax(249)})
                        Assert.Equal({0.0, 0, 124}, {Cells(1, 2).WaveformdataMin(0), Cells(1, 2).WaveformdataMin(1), Cells(1, 2).WaveformdataMin(249)})
                        Assert.Equal({250.0, 1}, {Cells(2, 0).WaveFormdataMax(0), Cells(2, 0).WaveFormdataMax(249)})
+                       Read_Readings_Line(1, Reply("AIZ7", "1|0|5.5|193|0", ChrW(4)) & RS)
+                       Assert.Equal({0, 0, 1, 12}, Cells(0, 1).NotesLine.Take(4))
                    Finally
                        Redimention_InspectionPlans()
                    End Try
@@ -495,9 +498,9 @@ Public Class TransferTests
     End Sub
 
     ''' <summary>
-    ''' A plan written to a file reads back the same: alone as a .sip into the slot given, or with
-    ''' another as a .sic, which splits into plans in the next free slots. The file starts with
-    ''' its header and each plan with its IP line.
+    ''' A plan written to a file reads back the same, notes and previous readings too: alone as a
+    ''' .sip into the slot given, or with another as a .sic, which splits into plans in the next
+    ''' free slots. The file starts with its header and each plan with its IP line.
     ''' </summary>
     <Fact>
     Public Sub PlanFiles_WriteThenRead_GiveSamePlans()
@@ -508,7 +511,8 @@ Public Class TransferTests
                    Try
                        FillPlan(1)
                        Read_Inspection_Plan_Line(2, SettingsReply("0", "1", "3", "10002"))
-                       Read_Readings_Line(2, Reply("AIZ7", "0|3|7.25|0|0") & RS)
+                       Read_Readings_Line(2, Reply("AIZ7", "0|3|7.25|193|0") & RS)
+                       Read_PreviousReadings(1, Reply("IPM", "0|0|12.1", "2|1|4.9"))
                        SaveInspectionPlan_to_File(1, Sip)
                        SaveInspectionPlan_to_File(1, Sic)
                        SaveInspectionPlan_to_File(2, Sic)
@@ -517,6 +521,7 @@ Public Class TransferTests
                        Assert.Equal({"IP" & US & "1", "IP" & US & "2"}, Lines.Where(Function(l) l.StartsWith("IP" & US)))
                        OpenInspectionPlan_from_file(5, Sip)
                        Assert.Equal(PlanText(1), PlanText(5))
+                       Assert.Equal({12.1, 4.9}, {InspectionPlans(5).PreviousReadings(0, 0).Thickness, InspectionPlans(5).PreviousReadings(1, 2).Thickness})
                        OpenInspectionCollection_from_File(Sic)
                        Assert.Equal({PlanText(1), PlanText(2)}, {PlanText(3), PlanText(4)})
                        Assert.Equal(6, GetNextFreeIPSlot())
